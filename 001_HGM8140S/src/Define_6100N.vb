@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports System.Drawing
 
-Module Define_6100N 
+Public Module Define_6100N 
   
  
  

@@ -1,13 +1,13 @@
-Imports NorleNix
-Imports NorleNix.ParaSet_Frm_6100N
-Imports NorleNix.ParaSet_Frm_6100N.Mod_Enum_6100N
-Imports NorleNix.ParaSet_Frm_6100N.Define_6100N
-Imports NorleNix.ParaSet_Frm_6100N.Common_6100N
-Imports NorleNix.UserControl_LanguageSwitch.LanguageHelper
-Imports NorleNix.Common
-Imports NorleNix.Config
-Imports NorleNix.SharedFun
-Imports NorleNix.DataProcess
+Imports SmartGen
+Imports SmartGen.ParaSet_Frm_6100N
+Imports SmartGen.ParaSet_Frm_6100N.Mod_Enum_6100N
+Imports SmartGen.ParaSet_Frm_6100N.Define_6100N
+Imports SmartGen.ParaSet_Frm_6100N.Common_6100N
+Imports SmartGen.UserControl_LanguageSwitch.LanguageHelper
+Imports SmartGen.Common
+Imports SmartGen.Config
+Imports SmartGen.SharedFun
+Imports SmartGen.DataProcess
 Partial Public Class Frm_Calibrate_VoltCurrent
     Inherits System.Windows.Forms.Form
 

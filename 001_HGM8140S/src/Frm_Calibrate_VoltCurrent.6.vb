@@ -1,4 +1,4 @@
-Imports NorleNix.Common
+Imports SmartGen.Common
 
 Partial Public Class Frm_Calibrate_VoltCurrent
     Inherits System.Windows.Forms.Form

@@ -99,7 +99,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
     ''' become "Sensor 1" to "Sensor 7".
     ''' </summary>
     Sub Linguister()
-        If (SmartGen.Common.Language = SmartGen.Common._Language.汉语) Then
+        If (SmartGen.Common.Language = SmartGen.Common._Language.Simp_Chinese) Then
 
             Me.GroupBox2.Text = "市电电压"
             Me.Button1.Text = "设置"
@@ -161,7 +161,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Button17.Text = "设置"
             Button18.Text = "设置"
             Button23.Text = "设置"
-        ElseIf (SmartGen.Common.Language = SmartGen.Common._Language.繁体) Then
+        ElseIf (SmartGen.Common.Language = SmartGen.Common._Language.Trad_Chinese) Then
             Me.GroupBox2.Text = "市電電壓"
             Me.Button1.Text = "設置"
             Me.Button2.Text = "設置"

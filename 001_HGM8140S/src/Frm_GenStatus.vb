@@ -1,6 +1,6 @@
-Imports NorleNix
-Imports NorleNix.Common
-Imports NorleNix.SharedFun
+Imports SmartGen
+Imports SmartGen.Common
+Imports SmartGen.SharedFun
 
 Partial Public Class Frm_GenStatus
     Inherits System.Windows.Forms.Form
@@ -15,9 +15,9 @@ Partial Public Class Frm_GenStatus
     Private Sub GetAlarmStr(ByRef StrList As List(Of String), ByVal DataB As Byte, ByVal startID As Byte, ByVal endID As Byte, ByVal Str_C() As String, ByVal Str_TW() As String, ByVal Str_E() As String)
         For i As Byte = startID To endID
             If BitByteN(DataB, i) = True Then
-                If Language = _Language.中文 Then
+                If Language = _Language.Simp_Chinese Then
                     StrList.Add(Str_C(i))
-                ElseIf Language = _Language.TW Then
+                ElseIf Language = _Language.Trad_Chinese Then
                     StrList.Add(Str_TW(i))
                 Else
                     StrList.Add(Str_E(i))
@@ -189,7 +189,7 @@ Partial Public Class Frm_GenStatus
     ''' leaves no caption in the old language.
     ''' </summary>
     Private Sub Linguister()
-        If Language = _Language.中文 Then
+        If Language = _Language.Simp_Chinese Then
             GroupBox2.Text = "发动机信息"        '状态信息.发动机信息
             Label110.Text = "发动机转速"     '状态信息.发动机转速
             Label113.Text = "电池电压"     '状态信息.电池电压
@@ -289,7 +289,7 @@ Partial Public Class Frm_GenStatus
             Label41.Text = "起动"   'WorkState3.TextString   
             Label51.Text = "远程模式" 'WorkState10.TextString   
 
-        ElseIf Language = _Language.TW Then
+        ElseIf Language = _Language.Trad_Chinese Then
             GroupBox2.Text = "發動機信息"        '状态信息.发动机信息
             Label110.Text = "發動機轉速"     '状态信息.发动机转速
             Label113.Text = "電池電壓"     '状态信息.電池电压
@@ -490,9 +490,9 @@ Partial Public Class Frm_GenStatus
     ''' Picks the tooltip text the same way as Linguister, with English as the fallback.
     ''' </summary>
     Private Sub SetTip(ByRef pic As PictureBox, ByVal str_C As String, ByVal str_TW As String, ByVal str_E As String)
-        If Language = _Language.中文 Then
+        If Language = _Language.Simp_Chinese Then
             ToolTip1.SetToolTip(pic, str_C)
-        ElseIf Language = _Language.TW Then
+        ElseIf Language = _Language.Trad_Chinese Then
             ToolTip1.SetToolTip(pic, str_TW)
         Else
             ToolTip1.SetToolTip(pic, str_E)

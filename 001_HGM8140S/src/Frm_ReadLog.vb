@@ -1,6 +1,6 @@
 Imports TeeChart
 Imports AxTeeChart
-Imports NorleNix.Common
+Imports SmartGen.Common
 
 ''' <summary>
 ''' Plots up to three rows of DisplayData on chart series 0 to 2, chosen with the check boxes in
@@ -26,9 +26,9 @@ Public Class Frm_ReadLog
         ' ListView1 plots row k.
         DisplayData = CType(Me.Tag, Double(,))
         Add_Item(ListView1)
-        If Language = _Language.中文 Then
+        If Language = _Language.Simp_Chinese Then
             Me.Text = "曲线分析"
-        ElseIf Language = _Language.TW Then
+        ElseIf Language = _Language.Trad_Chinese Then
             Me.Text = "曲線分析"
         Else
             Me.Text = "Curve Analysis"
@@ -103,9 +103,9 @@ Public Class Frm_ReadLog
         ' no slot changes.
         If Me.ListView1.CheckedItems.Count >= 4 Then
             e.Item.Checked = False
-            If Language = _Language.中文 Then
+            If Language = _Language.Simp_Chinese Then
                 MsgBox("最多选择3项", vbInformation, "提示")
-            ElseIf Language = _Language.TW Then
+            ElseIf Language = _Language.Trad_Chinese Then
                 MsgBox("最多選擇3項", vbInformation, "提示")
             Else
                 MsgBox("Choose no more than 3 options", vbInformation, "Information")

@@ -71,7 +71,7 @@ Public Class Frm_Valve
 #End Region
 
     Public Sub Linguister()
-        If SmartGen.Common.Language = SmartGen.Common._Language.Language_Chs Then
+        If SmartGen.Common.Language = SmartGen.Common._Language.Simp_Chinese Then
             Label4.Text = "反馈参数选择"
             EditConfig_1.CName = "进水阀目标值"
             EditConfig_2.CName = "进水阀响应"
@@ -88,7 +88,7 @@ Public Class Frm_Valve
 
             GroupBox1.Text = "进水阀"
             GroupBox2.Text = "供水阀"
-        ElseIf SmartGen.Common.Language = SmartGen.Common._Language.Language_Cht Then
+        ElseIf SmartGen.Common.Language = SmartGen.Common._Language.Trad_Chinese Then
             Label4.Text = "反饋參數選擇"
             EditConfig_1.CName = "進水閥目標值"
             EditConfig_2.CName = "進水閥響應"

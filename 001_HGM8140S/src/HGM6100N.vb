@@ -1,16 +1,16 @@
 Imports System.Xml
-Imports NorleNix
+Imports SmartGen
 
 ''' <summary>
 ''' Page set for the HGM6100N family, HGM6120N included. It builds the tree, opens the page for the
 ''' chosen node, and saves, loads and converts parameter files.
 ''' </summary>
 Public Class HGM6100N
-    Inherits NorleNix.Common
+    Inherits SmartGen.Common
 
     Public Sub New(ByVal _Name As String, Optional ByVal ifSetContrName As Boolean = True)
         ' ContrMonitorName is always set; ContrConfigName only when ifSetContrName is True.
-        If ifSetContrName = True Then NorleNix.Common.ContrConfigName = _Name
+        If ifSetContrName = True Then SmartGen.Common.ContrConfigName = _Name
         ContrMonitorName = _Name
         Initvalue_6100N.SetInitvalue() '初始化参数
         Mod_SersorPoint.Initial_CurvePoint()
@@ -408,7 +408,7 @@ Nextp1:
         '原始数据
         writer.WriteStartElement(_BigConfig.Name)
         p = 0
-        For Each _config As NorleNix.Config In _BigConfig.ConfigList
+        For Each _config As SmartGen.Config In _BigConfig.ConfigList
             p += 1
             ' Elements are numbered from N0001 in list order, so the 12th entry is N0012.
             writer.WriteStartElement("N" & Format(p, "0000"))

@@ -7,7 +7,7 @@ Option Explicit On
 ''' reordering a member shifts every later offset, so placeholders named 保留 must stay where they
 ''' are. Where an enum ends in 总数, its value equals the number of fields before it.
 ''' </summary>
-Module Mod_Enum_6100N
+Public Module Mod_Enum_6100N
 
 #Region "控制器最大支持分页"
 

@@ -579,7 +579,7 @@ namespace HGM9X00
             繁体中文ToolStripMenuItem.Checked = false;
             繁体中文ToolStripMenuItem1.Checked = false;
             Define.InitValue[1] = Microsoft.VisualBasic.CompilerServices.Conversions.ToString(0);
-            SmartGen.Common.Language = SmartGen.Common._Language.Simple;
+            SmartGen.Common.Language = SmartGen.Common._Language.Simp_Chinese;
             // The address is saved before the language change and restored afterwards, because
             // rebuilding the tree and controls can reset the address box. ToByte throws if the box
             // holds non-numeric text.
