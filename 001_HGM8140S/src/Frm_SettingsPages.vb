@@ -1,0 +1,17 @@
+Public Class Frm_Module : Inherits Frm_ConfigPage : End Class
+Public Class Frm_Mains : Inherits Form : End Class
+Public Class Frm_Gens : Inherits Frm_ConfigPage : End Class
+Public Class Frm_Timer : Inherits Frm_ConfigPage : End Class
+Public Class Frm_Engine : Inherits Frm_ConfigPage : End Class
+Public Class Frm_Loads : Inherits Frm_ConfigPage : End Class
+Public Class Frm_Switch : Inherits Frm_ConfigPage : End Class
+Public Class Frm_Sensor : Inherits Frm_ConfigPage : End Class
+Public Class Frm_Input : Inherits Frm_ConfigPage : End Class
+Public Class Frm_Output : Inherits Frm_ConfigPage : End Class
+Public Class Frm_Out_Delay_User : Inherits Frm_ConfigPage : End Class
+Public Class Frm_Out_Relay_Com : Inherits Frm_ConfigPage : End Class
+Public Class Frm_Start : Inherits Frm_ConfigPage : End Class
+Public Class Frm_Stop : Inherits Frm_ConfigPage : End Class
+Public Class Frm_Maintenance : Inherits Frm_ConfigPage : End Class
+Public Class Frm_MasterAndSlaver : Inherits Frm_ConfigPage : End Class
+Public Class Frm_AIN16_M02_4_20mA : Inherits Frm_ConfigPage : End Class
