@@ -75,7 +75,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
     ''' This undoes what the load handler set up. It lowers both read flags and saves the five
     ''' reference values so the next opening restores them.
     ''' </summary>
-    Private Sub Frm_Calibrate_VoltCurrent_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Frm_Calibrate_VoltCurrent_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         ' Both flags are raised when the form loads and must be cleared here, or reading continues
         ' after the screen is gone.
@@ -288,7 +288,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         End If
     End Sub
 
-    Private Sub Frm_Calibrate_VoltCurrent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Frm_Calibrate_VoltCurrent_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' This reads back what SaveXSValue stored when the screen was last closed.
         LoadXSValue()
