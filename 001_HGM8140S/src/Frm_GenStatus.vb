@@ -501,12 +501,12 @@ Partial Public Class Frm_GenStatus
 
 #End Region
 
-    Private Sub Frm_GenStatus_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Frm_GenStatus_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' Keeps the form scrolled fully left whenever it is resized.
         Me.HorizontalScroll.Value = 0
     End Sub
 
-    Private Sub Frm_GenStatus_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Frm_GenStatus_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
         ' Centres Panel1 when the form is wider than it, and otherwise pins it 10 pixels from the
         ' left; a form 1200 wide with a panel 1000 wide gives Left 100. The scroll is reset first
         ' so that Left is measured from the unscrolled area. Converting the Double quotient to
@@ -523,5 +523,121 @@ Partial Public Class Frm_GenStatus
     Private Sub PictureBox12_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox12.Click
         ' PictureBox12 shares the button styling above and requests code 6.
         ComCmd.RemoteControl = 6
+    End Sub
+    Private Sub Frm_GenStatus_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Linguister()
+        SetTip(PictureBox25, "停机", "停機", "Stop")
+        SetTip(PictureBox27, "合/分闸", "合/分閘", "Close/Open")
+        SetTip(PictureBox26, "手动", "手動", "Manual")
+        SetTip(PictureBox28, "自动", "自動", "Auto")
+        SetTip(PictureBox12, "起动", "起動", "Start")
+        SetInitEngineStrongInfo()
+        ComCmd.ReadMonitorData = True
+        Define_6100N.ReadModdataCount = 6
+        Timer1.Enabled = True
+    End Sub
+
+    Private Sub Frm_GenStatus_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        Timer1.Enabled = False
+        ComCmd.ReadMonitorData = False
+    End Sub
+
+    ''' <summary>
+    ''' Shows the last poll: words of RealTimeData by their Monitor offset, flags by their bit in
+    ''' RealTimeByteData(group), JianKong1 being group 0.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Label120.Text = RealTimeData(Monitor.转速) & " RPM"
+        Label121.Text = GetMonitorValue(RealTimeData(Monitor.电池电压), 1) & " V"
+        Label122.Text = GetMonitorValue(RealTimeData(Monitor.D正电压), 1) & " V"
+        Label123.Text = GetMonitorValue(RealTimeData(Monitor.电池组电压值), 1) & " V"
+
+        GetSensor(1, Label27, Label124)
+        GetSensor(2, Label28, Label125)
+        GetSensor(3, Label29, Label126)
+        GetSensor(4, Label47, Label127)
+        GetSensor(5, Label60, Label128)
+        GetSensor(6, Label59, Label129)
+        GetSensor(7, Label58, Label130)
+
+        ' A conventional engine (type 0) sends none of the further values.
+        If BigConfig_2000.ConfigList(Config_2000.发动机类型).ModValue = 0 Then
+            SetInitEngineStrongInfo()
+        Else
+            Label1.Text = GetPressValue(RealTimeData(Monitor.冷却液压力), 0)
+            Label2.Text = GetPressValue(RealTimeData(Monitor.燃油压力), 0)
+            Label6.Text = GetPressValue(RealTimeData(Monitor.涡轮压力), 0)
+            Label4.Text = GetTempValue(RealTimeData(Monitor.进气口温度), 0)
+            Label5.Text = GetTempValue(RealTimeData(Monitor.排气口温度), 0)
+            Label38.Text = RealTimeData(Monitor.冷却液位) & " %"
+            Label3.Text = GetTempValue(RealTimeData(Monitor.燃油温度), 0)
+            Label40.Text = GetTempValue(RealTimeData(Monitor.机油温度), 0)
+            Label7.Text = GetMonitorValue(RealTimeData(Monitor.燃油消耗), 1) & " L/h"
+            Label8.Text = Format((RealTimeData(Monitor.累计燃油消耗高位) * 65536L + RealTimeData(Monitor.累计燃油消耗低位)) / 10, "0.0") & " L"
+        End If
+
+        Dim b As Byte = RealTimeByteData(JianKong.JianKong7)
+        SetInputPic(b, JianKong7.可编程输入口1, PictureBox11)
+        SetInputPic(b, JianKong7.可编程输入口2, PictureBox13)
+        SetInputPic(b, JianKong7.可编程输入口3, PictureBox14)
+        SetInputPic(b, JianKong7.可编程输入口4, PictureBox15)
+        SetInputPic(b, JianKong7.可编程输入口5, PictureBox16)
+        SetInputPic(b, JianKong7.可编程输入口6, PictureBox17)
+        SetInputPic(b, JianKong7.紧急停机输入, PictureBox18)
+
+        b = RealTimeByteData(JianKong.JianKong8)
+        SetOutputPic(b, JianKong8.可编程输出口1, PictureBox19)
+        SetOutputPic(b, JianKong8.可编程输出口2, PictureBox20)
+        SetOutputPic(b, JianKong8.可编程输出口3, PictureBox21)
+        SetOutputPic(b, JianKong8.可编程输出口4, PictureBox22)
+        SetOutputPic(b, JianKong8.可编程输出口5, PictureBox24)
+        SetOutputPic(RealTimeByteData(JianKong.JianKong9), JianKong9.可编程输出口6, PictureBox29)
+        SetOutputPic(RealTimeByteData(JianKong.JianKong9), JianKong9.可编程输出口7, PictureBox30)
+        SetOutputPic(b, JianKong8.燃油继电器输出, PictureBox31)
+        SetOutputPic(b, JianKong8.起动继电器输出, PictureBox32)
+        SetOutputPic(b, JianKong8.起动继电器输出, PictureBox5)
+
+        b = RealTimeByteData(JianKong.JianKong1)
+        SetOutputPic(b, JianKong1.公共停机报警, PictureBox7)
+        SetOutputPic(b, JianKong1.公共警告报警, PictureBox8)
+        SetOutputPic(b, JianKong1.公共跳闸停机, PictureBox9)
+        SetOutputPic(b, JianKong1.公共跳闸不停机, PictureBox10)
+        SetOutputPic(b, JianKong1.发电带负载, PictureBox4)
+        SetOutputPic(b, JianKong1.远程模式, PictureBox6)
+        b = RealTimeByteData(JianKong.JianKong6)
+        SetOutputPic(b, JianKong6.系统在停机模式, PictureBox1)
+        SetOutputPic(b, JianKong6.系统在自动模式, PictureBox2)
+        SetOutputPic(b, JianKong6.系统在手动模式, PictureBox3)
+
+        ' The alarm flags: groups 2 to 5 and 11 to 22 whole, and the alarms of groups 6 and 10.
+        Dim alarms As New List(Of String)
+        For g As Integer = JianKong.JianKong2 To JianKong.JianKong22
+            Dim names() As String = FlagNames(g)
+            Select Case g
+                Case JianKong.JianKong6
+                    GetAlarmStr(alarms, RealTimeByteData(g), JianKong6.维护时间到停机报警, JianKong6.过功率停机报警, names, names, names)
+                Case JianKong.JianKong10
+                    GetAlarmStr(alarms, RealTimeByteData(g), JianKong10.发电过压, JianKong10.发电过流警告, names, names, names)
+                    GetAlarmStr(alarms, RealTimeByteData(g), JianKong10.ECU警告, JianKong10.ECU警告, names, names, names)
+                Case JianKong.JianKong7, JianKong.JianKong8, JianKong.JianKong9
+                Case Else
+                    GetAlarmStr(alarms, RealTimeByteData(g), 0, 7, names, names, names)
+            End Select
+        Next
+        If Not alarms.SequenceEqual(ListBox1.Items.Cast(Of String)()) Then
+            ListBox1.Items.Clear()
+            ListBox1.Items.AddRange(alarms.ToArray())
+        End If
+
+        Label131.Text = RealTimeData(Monitor.维护倒计时小时) & " h"
+        Label132.Text = RealTimeData(Monitor.维护倒计时分) & " min"
+        Label133.Text = (RealTimeData(Monitor.油机运行累计小时高位) * 65536L + RealTimeData(Monitor.油机运行累计小时低位)) & ":" & _
+            Format(RealTimeData(Monitor.油机运行累计分钟), "00") & ":" & Format(RealTimeData(Monitor.油机运行累计秒种), "00")
+        Label134.Text = RealTimeData(Monitor.累计开机次数高位) * 65536L + RealTimeData(Monitor.累计开机次数低位)
+        Label135.Text = Format(RealTimeData(Monitor.控制器时间年), "00") & "-" & Format(RealTimeData(Monitor.控制器时间月), "00") & "-" & Format(RealTimeData(Monitor.控制器时间日), "00")
+        Label136.Text = Format(RealTimeData(Monitor.控制器时间时), "00") & ":" & Format(RealTimeData(Monitor.控制器时间分), "00") & ":" & Format(RealTimeData(Monitor.控制器时间秒), "00")
+        Label137.Text = "V" & GetMonitorValue(RealTimeData(Monitor.软件版本), 2)
+        Label138.Text = "V" & GetMonitorValue(RealTimeData(Monitor.控制器硬件版本), 2)
+        Label139.Text = Format(RealTimeData(Monitor.发布年), "00") & "-" & Format(RealTimeData(Monitor.发布月), "00") & "-" & Format(RealTimeData(Monitor.发布日), "00")
     End Sub
 End Class
