@@ -4,7 +4,7 @@
 set -u
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
-dotnet build HGM.sln -nologo -v q -clp:ErrorsOnly || exit 1
+dotnet build HGM.slnx -nologo -v q -clp:ErrorsOnly || exit 1
 [ "${1:-}" = "--no-test" ] && exit 0
 
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
