@@ -7,10 +7,11 @@
 Public Class Frm_ConfigPage
     Inherits Form
 
-    ''' <summary>One listed entry: the block, its index there, and the box that edits it.</summary>
+    ''' <summary>One listed entry: the block, its index there, its caption and the box that edits it.</summary>
     Friend Class Row
         Public Block As BigConfig
         Public Index As Integer
+        Public Caption As Label
         Public Box As NumericUpDown
     End Class
 
@@ -39,10 +40,11 @@ Public Class Frm_ConfigPage
             Dim name As String = [Enum].GetName(Members, i)
             If name.StartsWith("保留") Then Continue For
             Dim n As Integer = Rows.Count
-            Dim box As New NumericUpDown With {.Minimum = 0, .Maximum = 65535, .Width = 80}
-            Table.Controls.Add(New Label With {.Text = name, .AutoSize = True, .Anchor = AnchorStyles.Left}, (n \ RowsPerColumn) * 2, n Mod RowsPerColumn)
-            Table.Controls.Add(box, (n \ RowsPerColumn) * 2 + 1, n Mod RowsPerColumn)
-            Rows.Add(New Row With {.Block = Block, .Index = i, .Box = box})
+            Dim r As New Row With {.Block = Block, .Index = i, .Caption = New Label With {.Text = name, .AutoSize = True, .Anchor = AnchorStyles.Left},
+                                   .Box = New NumericUpDown With {.Minimum = 0, .Maximum = 65535, .Width = 80}}
+            Table.Controls.Add(r.Caption, (n \ RowsPerColumn) * 2, n Mod RowsPerColumn)
+            Table.Controls.Add(r.Box, (n \ RowsPerColumn) * 2 + 1, n Mod RowsPerColumn)
+            Rows.Add(r)
         Next
     End Sub
 
