@@ -634,10 +634,10 @@ Partial Public Class Frm_GenStatus
         Label133.Text = (RealTimeData(Monitor.油机运行累计小时高位) * 65536L + RealTimeData(Monitor.油机运行累计小时低位)) & ":" & _
             Format(RealTimeData(Monitor.油机运行累计分钟), "00") & ":" & Format(RealTimeData(Monitor.油机运行累计秒种), "00")
         Label134.Text = RealTimeData(Monitor.累计开机次数高位) * 65536L + RealTimeData(Monitor.累计开机次数低位)
-        Label135.Text = Format(RealTimeData(Monitor.控制器时间年), "00") & "-" & Format(RealTimeData(Monitor.控制器时间月), "00") & "-" & Format(RealTimeData(Monitor.控制器时间日), "00")
+        Label135.Text = Format(2000 + RealTimeData(Monitor.控制器时间年), "0000") & "-" & Format(RealTimeData(Monitor.控制器时间月), "00") & "-" & Format(RealTimeData(Monitor.控制器时间日), "00")
         Label136.Text = Format(RealTimeData(Monitor.控制器时间时), "00") & ":" & Format(RealTimeData(Monitor.控制器时间分), "00") & ":" & Format(RealTimeData(Monitor.控制器时间秒), "00")
         Label137.Text = "V" & GetMonitorValue(RealTimeData(Monitor.软件版本), 2)
         Label138.Text = "V" & GetMonitorValue(RealTimeData(Monitor.控制器硬件版本), 2)
-        Label139.Text = Format(RealTimeData(Monitor.发布年), "00") & "-" & Format(RealTimeData(Monitor.发布月), "00") & "-" & Format(RealTimeData(Monitor.发布日), "00")
+        Label139.Text = Format(2000 + RealTimeData(Monitor.发布年), "0000") & "-" & Format(RealTimeData(Monitor.发布月), "00") & "-" & Format(RealTimeData(Monitor.发布日), "00")
     End Sub
 End Class
