@@ -327,7 +327,7 @@ namespace HGM9X00
                 }
 
                 // 如果有通讯报错, 检查模块
-                if (SmartGen.Common.ComData_Err)
+                if (SmartGen.Common.ComData_Err | SmartGen.Common.ReadContrName)
                 {
                     // A failed data exchange triggers a new module query. Whether that query
                     // succeeds decides if polling continues at all.
@@ -415,6 +415,7 @@ namespace HGM9X00
 
         private void ContentsToolStripMenuItem_Click(System.Object sender, System.EventArgs e)
         {
+            OpenHelp();
         }
 
         public void OpenHelp()
