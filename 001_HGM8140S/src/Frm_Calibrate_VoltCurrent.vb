@@ -353,7 +353,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         ' FlexCureType and the sensor arrays.
         For i As Integer = 0 To 6
 
-            FlexCureType(0) = Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(1).ModValue
+            FlexCureType(i) = Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(1 + i * 19).ModValue
 
             SetFlexInitValue(i, NumericUpDownArr(i))
 
