@@ -8,6 +8,7 @@
 '   the first register of a table holds the last command of function 9, the following registers
 '   the bytes of function 10, two a register, high byte first. Command 0 clears the table and
 '   starts writing again from its beginning; later function 10 frames append.
+'   A model code written to register 1099 also shows in register 71.
 '   Start values come from Controller.txt beside the program ("address value" a line, "C" before
 '   the address for a coil; decimal or 0x hex; # starts a comment).
 Imports System.IO
@@ -16,6 +17,8 @@ Public Class RegisterMap
     Public Const CoilCount As Integer = 176
     Public Const TableStart As Integer = 60000
     Public Const TableSize As Integer = 2000
+    Public Const ModelCodeSet As Integer = 1099
+    Public Const ModelCode As Integer = 71
 
     Private ReadOnly Regs(65535) As UShort
     Private ReadOnly Coils(CoilCount - 1) As Boolean
@@ -76,6 +79,8 @@ Public Class RegisterMap
                     Return Echo(pdu, 5)
                 Case 6
                     Regs(a) = CUShort(v)
+                    ' The model code set by calibration (Adjust 控制器型号) shows among the live readings (Monitor 控制器型号).
+                    If a = ModelCodeSet Then Regs(ModelCode) = CUShort(v)
                     Return Echo(pdu, 5)
                 Case 9
                     If a < 1 OrElse a > 2 Then Return Fault(func, 2)
