@@ -1,7 +1,3 @@
-Imports System.Windows.Forms
-Imports HGM8140S
-Imports Xunit
-
 ''' <summary>The settings pages as HGM6100N.TreeViewEvents opens them from the tree.</summary>
 Public Class SettingsPagesTests
     Implements IDisposable
@@ -87,30 +83,47 @@ Public Class SettingsPagesTests
     End Sub
 
     <Fact>
-    Public Sub AnEditSurvivesAnotherPageAndIsSavedToTheFile()
-        Box("Timer", BigConfig_1000, Config_1000.开机延时).Value = 77
-        Open("Engine")
-        Dim b = Box("Timer", BigConfig_1000, Config_1000.开机延时)
-        Assert.Equal(77D, b.Value)
-        b.Value = 78 ' still only on the open page when the file is saved
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "settings_" & Guid.NewGuid.ToString("N") & ".hgm")
-        Assert.True(Model.SaveFile(file))
-        Dim doc As New Xml.XmlDocument
-        doc.Load(file)
-        IO.File.Delete(file)
-        Assert.Equal("78", doc.SelectSingleNode("//Config_1000/N" & Format(Config_1000.开机延时 + 1, "0000")).Attributes("Value").Value)
+    Public Sub AnEditSurvivesAnotherPageAndReachesTheModuleAndTheFile()
+        Using h As New LinkHarness(), d As New Dialogs("1234")
+            h.UseTcp()
+            h.Model.Main_Cycle()
+            Box("Timer", BigConfig_1000, Config_1000.开机延时).Value = 77
+            Open("Engine")
+            Dim b = Box("Timer", BigConfig_1000, Config_1000.开机延时)
+            Assert.Equal(77D, b.Value)
+            b.Value = 78 ' still only on the open page when the write starts
+            SmartGen.Common.ComCmd.WConfig = True
+            Assert.True(h.Cycle(Function() Not SmartGen.Common.ComCmd.WConfig))
+            Assert.Equal(78US, LinkHarness.Register(Addr_Config_1000 + Config_1000.开机延时))
+            b.Value = 79
+            Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "settings_" & Guid.NewGuid.ToString("N") & ".hgm")
+            Assert.True(Model.SaveFile(file))
+            Dim doc As New Xml.XmlDocument
+            doc.Load(file)
+            IO.File.Delete(file)
+            Assert.Equal("79", doc.SelectSingleNode("//Config_1000/N" & Format(Config_1000.开机延时 + 1, "0000")).Attributes("Value").Value)
+        End Using
     End Sub
 
     <Fact>
-    Public Sub OpeningAFileRefreshesTheOpenPage()
+    Public Sub ReadingTheConfigurationOrOpeningAFileRefreshesTheOpenPage()
+        Using h As New LinkHarness(), d As New Dialogs()
+            h.UseTcp()
+            h.Model.Main_Cycle()
+            Dim b = Box("Timer", BigConfig_1000, Config_1000.开机延时)
+            b.Value = 99
+            SmartGen.Common.ComCmd.RConfig = True
+            Assert.True(h.Cycle(Function() Not SmartGen.Common.ComCmd.RConfig))
+            Assert.Equal(7D, b.Value) ' the module's value (stubs/Controller/Controller.txt)
+        End Using
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "settings_" & Guid.NewGuid.ToString("N") & ".hgm")
-        Dim b = Box("FlexibleSensor2", BigConfig_SensorAlarm_2800, Config_SensorAlarm_2800.传感器2上限警告值延时值)
-        b.Value = 41
+        Dim s = Box("FlexibleSensor2", BigConfig_SensorAlarm_2800, Config_SensorAlarm_2800.传感器2上限警告值延时值)
+        s.Value = 41
         Assert.True(Model.SaveFile(file))
-        b.Value = 42
+        s.Value = 42
         Assert.True(Model.LoadFile(file))
         IO.File.Delete(file)
-        Assert.Equal(41D, b.Value)
+        Assert.Equal(41D, s.Value)
     End Sub
 
     <Fact>
