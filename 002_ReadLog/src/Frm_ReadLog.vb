@@ -30,7 +30,7 @@ Public Class Frm_ReadLog
             ' last 60 bytes.
             ReDim DisplayData(ArrByte.Length \ (200 * 2 + 85 * 2) - 1, 200 + 85 - 1)
             If ArrByte.Length Mod (200 * 2 + 85 * 2) <> 0 Then
-                ReDim Preserve ArrByte(ArrByte.Length \ (200 * 2 + 85 * 2) * (200 * 2 + 85 * 2) - 1)
+                ReDim Preserve ArrByte((ArrByte.Length \ (200 * 2 + 85 * 2)) * (200 * 2 + 85 * 2) - 1)
             End If
             Dim n As Integer
             i = 0
@@ -538,10 +538,10 @@ Public Class Frm_ReadLog
         HGM_Action_Init()
         ' Values from the clicked record are cleared on every switch.
         Call Initlbl()
-        ' Item checks raised while Add_Item rebuilds the list are ignored.
+        ' Item checks raised while Add_Item rebuilds the list and the saved slots are re-checked
+        ' are ignored.
         FrmLoad = False
         Add_Item(ListView1)
-        FrmLoad = True
         ' Re-checks the saved slots on the rebuilt list and retitles their series in the new
         ' language.
         If My.Settings.Series0 <> -1 Then
@@ -556,6 +556,7 @@ Public Class Frm_ReadLog
             ListView1.Items(My.Settings.Series2).Checked = True
             AxTChart1.Series(2).Title = ListView1.Items(My.Settings.Series2).Text
         End If
+        FrmLoad = True
 
         ToolStripLabel1.Text = str
     End Sub

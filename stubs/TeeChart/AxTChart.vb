@@ -92,9 +92,9 @@ Namespace Global.AxTeeChart
             g.DrawRectangle(Pens.Black, r)
             ' Axis labels: the ends and the middle of each range.
             For k As Integer = 0 To 2
-                Dim v As Double = l.mMin + (l.mMax - l.mMin) * k / 2
+                Dim v As Double = l.Minimum + (l.Maximum - l.Minimum) * k / 2
                 g.DrawString(Format(v, "0.#"), Font, Brushes.Black, 2, l.CalcPosValue(v) - 6)
-                v = b.mMin + (b.mMax - b.mMin) * k / 2
+                v = b.Minimum + (b.Maximum - b.Minimum) * k / 2
                 g.DrawString(Format(v, "0.#"), Font, Brushes.Black, b.CalcPosValue(v) - 10, r.Bottom + 4)
             Next
             g.SetClip(r)

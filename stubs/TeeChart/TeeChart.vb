@@ -86,8 +86,8 @@ Namespace Global.TeeChart
     Public Class IAxis
         Private ReadOnly Owner As Control
         Private ReadOnly Horizontal As Boolean
-        Friend mMin As Double
-        Friend mMax As Double
+        Private mMin As Double
+        Private mMax As Double
 
         Friend Sub New(ByVal owner As Control, ByVal horizontal As Boolean, ByVal min As Double, ByVal max As Double)
             Me.Owner = owner
@@ -95,6 +95,18 @@ Namespace Global.TeeChart
             mMin = min
             mMax = max
         End Sub
+
+        Public ReadOnly Property Minimum As Double
+            Get
+                Return mMin
+            End Get
+        End Property
+
+        Public ReadOnly Property Maximum As Double
+            Get
+                Return mMax
+            End Get
+        End Property
 
         Public Sub SetMinMax(ByVal Min As Double, ByVal Max As Double)
             mMin = Min
