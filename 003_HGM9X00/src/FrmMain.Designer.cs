@@ -199,6 +199,7 @@ namespace HGM9X00
             this.ToolStripStatusLabel1.AutoSize = false;
             this.ToolStripStatusLabel1.Size = new System.Drawing.Size(120, 17);
             this.ToolStripStatusLabel2.Name = "ToolStripStatusLabel2";
+            resources.ApplyResources(this.ToolStripStatusLabel2, "ToolStripStatusLabel2");
             this.ToolStripStatusLabel2.AutoSize = false;
             this.ToolStripStatusLabel2.Size = new System.Drawing.Size(240, 17);
             this.ToolStripStatusLabel2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft;
