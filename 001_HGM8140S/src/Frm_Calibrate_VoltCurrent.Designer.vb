@@ -135,37 +135,37 @@ Partial Class Frm_Calibrate_VoltCurrent
         '
         'GroupBox2 (mains voltage)
         '
-        Place(Me.GroupBox2, Me.Panel1, 8, 8, 300, 175)
+        Place(Me.GroupBox2, Me.Panel1, 4, 4, 250, 175)
         Row(Me.GroupBox2, 20, Caption("A"), Nothing, Me.NumericUpDown1, Me.Button1)
         Row(Me.GroupBox2, 48, Caption("B"), Nothing, Me.NumericUpDown2, Me.Button2)
         Row(Me.GroupBox2, 76, Caption("C"), Nothing, Me.NumericUpDown3, Me.Button3)
         Row(Me.GroupBox2, 104, Caption("±"), Nothing, Me.NumericUpDown12, Nothing)
-        Place(Me.Button28, Me.GroupBox2, 8, 136, 90, 25)
-        Place(Me.Button20, Me.GroupBox2, 190, 136, 100, 25)
+        Place(Me.Button28, Me.GroupBox2, 8, 136, 85, 25)
+        Place(Me.Button20, Me.GroupBox2, 157, 136, 85, 25)
         '
         'GroupBox3 (generator voltage)
         '
-        Place(Me.GroupBox3, Me.Panel1, 316, 8, 300, 175)
+        Place(Me.GroupBox3, Me.Panel1, 258, 4, 250, 175)
         Row(Me.GroupBox3, 20, Caption("A"), Me.Label11, Me.NumericUpDown6, Me.Button6)
         Row(Me.GroupBox3, 48, Caption("B"), Me.Label9, Me.NumericUpDown5, Me.Button5)
         Row(Me.GroupBox3, 76, Caption("C"), Me.Label7, Me.NumericUpDown4, Me.Button4)
         Row(Me.GroupBox3, 104, Caption("±"), Nothing, Me.NumericUpDown16, Nothing)
-        Place(Me.Button29, Me.GroupBox3, 8, 136, 90, 25)
-        Place(Me.Button21, Me.GroupBox3, 190, 136, 100, 25)
+        Place(Me.Button29, Me.GroupBox3, 8, 136, 85, 25)
+        Place(Me.Button21, Me.GroupBox3, 157, 136, 85, 25)
         '
         'GroupBox4 (load current)
         '
-        Place(Me.GroupBox4, Me.Panel1, 624, 8, 300, 175)
+        Place(Me.GroupBox4, Me.Panel1, 512, 4, 250, 175)
         Row(Me.GroupBox4, 20, Caption("A"), Me.Label17, Me.NumericUpDown9, Me.Button9)
         Row(Me.GroupBox4, 48, Caption("B"), Me.Label15, Me.NumericUpDown8, Me.Button8)
         Row(Me.GroupBox4, 76, Caption("C"), Me.Label13, Me.NumericUpDown7, Me.Button7)
         Row(Me.GroupBox4, 104, Caption("±"), Nothing, Me.NumericUpDown13, Nothing)
-        Place(Me.Button30, Me.GroupBox4, 8, 136, 90, 25)
-        Place(Me.Button22, Me.GroupBox4, 190, 136, 100, 25)
+        Place(Me.Button30, Me.GroupBox4, 8, 136, 85, 25)
+        Place(Me.Button22, Me.GroupBox4, 157, 136, 85, 25)
         '
         'GroupBox7 (sensors 1 to 7, then the common-end reading and its coefficient)
         '
-        Place(Me.GroupBox7, Me.Panel1, 8, 190, 300, 315)
+        Place(Me.GroupBox7, Me.Panel1, 4, 183, 250, 340)
         Row(Me.GroupBox7, 20, Me.Label23, Me.Label24, Me.NumericUpDown18, Me.Button12)
         Row(Me.GroupBox7, 48, Me.Label20, Me.Label19, Me.NumericUpDown10, Me.Button10)
         Row(Me.GroupBox7, 76, Me.Label22, Me.Label21, Me.NumericUpDown11, Me.Button11)
@@ -174,45 +174,45 @@ Partial Class Frm_Calibrate_VoltCurrent
         Row(Me.GroupBox7, 160, Me.Label36, Me.Label35, Me.NumericUpDown23, Me.Button18)
         Row(Me.GroupBox7, 188, Me.Label40, Me.Label39, Me.NumericUpDown24, Me.Button23)
         Row(Me.GroupBox7, 216, Caption("±"), Nothing, Me.NumericUpDown14, Nothing)
-        Place(Me.Button33, Me.GroupBox7, 8, 246, 90, 25)
-        Place(Me.Button27, Me.GroupBox7, 190, 246, 100, 25)
-        Place(Me.Button49, Me.GroupBox7, 8, 278, 190, 25)
-        Place(Me.Label27, Me.GroupBox7, 202, 280, 45, 21)
-        Place(Me.Label28, Me.GroupBox7, 250, 280, 45, 21)
+        Place(Me.Button33, Me.GroupBox7, 8, 246, 85, 25)
+        Place(Me.Button27, Me.GroupBox7, 157, 246, 85, 25)
+        Place(Me.Button49, Me.GroupBox7, 8, 278, 234, 25)
+        Place(Me.Label27, Me.GroupBox7, 68, 308, 50, 21)
+        Place(Me.Label28, Me.GroupBox7, 120, 308, 50, 21)
         '
         'GroupBox6 (battery, D+ and battery pack voltage)
         '
-        Place(Me.GroupBox6, Me.Panel1, 316, 190, 300, 175)
+        Place(Me.GroupBox6, Me.Panel1, 258, 183, 250, 175)
         Row(Me.GroupBox6, 20, Me.Label30, Me.Label29, Me.NumericUpDown15, Me.Button15)
         Row(Me.GroupBox6, 48, Me.Label38, Me.Label37, Me.NumericUpDown19, Me.Button19)
         Row(Me.GroupBox6, 76, Me.Label25, Me.Label26, Me.NumericUpDown21, Me.Button13)
         Row(Me.GroupBox6, 104, Caption("±"), Nothing, Me.NumericUpDown17, Nothing)
-        Place(Me.Button32, Me.GroupBox6, 8, 136, 90, 25)
-        Place(Me.Button24, Me.GroupBox6, 190, 136, 100, 25)
+        Place(Me.Button32, Me.GroupBox6, 8, 136, 85, 25)
+        Place(Me.Button24, Me.GroupBox6, 157, 136, 85, 25)
         '
         'GroupBox1 (module type)
         '
-        Place(Me.GroupBox1, Me.Panel1, 316, 372, 300, 60)
+        Place(Me.GroupBox1, Me.Panel1, 512, 183, 250, 60)
         Me.ComboBox5.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox5.Name = "ComboBox5"
-        Place(Me.ComboBox5, Me.GroupBox1, 8, 22, 200, 21)
-        Place(Me.Button16, Me.GroupBox1, 220, 20, 70, 25)
+        Place(Me.ComboBox5, Me.GroupBox1, 8, 22, 170, 21)
+        Place(Me.Button16, Me.GroupBox1, 186, 20, 56, 25)
         '
         'Button50
         '
-        Place(Me.Button50, Me.Panel1, 316, 440, 220, 25)
+        Place(Me.Button50, Me.Panel1, 512, 251, 250, 25)
         '
         'Panel1
         '
         Me.Panel1.Location = New System.Drawing.Point(0, 0)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(932, 512)
+        Me.Panel1.Size = New System.Drawing.Size(766, 527)
         '
         'Frm_Calibrate_VoltCurrent
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(932, 512)
+        Me.ClientSize = New System.Drawing.Size(766, 527)
         Me.Controls.Add(Me.Panel1)
         Me.Name = "Frm_Calibrate_VoltCurrent"
         Me.Panel1.ResumeLayout(False)
@@ -223,7 +223,6 @@ Partial Class Frm_Calibrate_VoltCurrent
         nud.DecimalPlaces = decimals
         nud.Increment = If(decimals = 0, 1D, 0.1D)
         nud.Maximum = max
-        nud.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
     End Sub
 
     Private Shared Function Caption(ByVal text As String) As System.Windows.Forms.Label
@@ -240,10 +239,10 @@ Partial Class Frm_Calibrate_VoltCurrent
 
     'One input row: caption at the left, live reading, reference box and its Set button.
     Private Shared Sub Row(ByVal g As System.Windows.Forms.Control, ByVal y As Integer, ByVal cap As System.Windows.Forms.Label, ByVal reading As System.Windows.Forms.Label, ByVal nud As System.Windows.Forms.NumericUpDown, ByVal btn As System.Windows.Forms.Button)
-        Place(cap, g, 8, y + 2, 80, 21)
-        If reading IsNot Nothing Then Place(reading, g, 92, y + 2, 55, 21)
-        Place(nud, g, 150, y + 2, 75, 21)
-        If btn IsNot Nothing Then Place(btn, g, 230, y, 60, 25)
+        Place(cap, g, 8, y + 2, 60, 21)
+        If reading IsNot Nothing Then Place(reading, g, 68, y + 2, 50, 21)
+        Place(nud, g, 120, y + 2, 66, 21)
+        If btn IsNot Nothing Then Place(btn, g, 190, y, 52, 25)
     End Sub
 
 End Class
