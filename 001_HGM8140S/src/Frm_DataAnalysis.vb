@@ -27,8 +27,8 @@ Public Class Frm_DataAnalysis
         ListView1.Size = New Size(520, 200)
         ListView2.Location = New Point(10, 254)
         ListView2.Size = New Size(900, 300)
-        For i As Integer = 0 To enum_MoreEventRecord_Small.总数 - 1
-            ListView2.Columns.Add(CType(i, enum_MoreEventRecord_Small).ToString(), 60)
+        For Each s As String In ReadingNames()
+            ListView2.Columns.Add(s, 70)
         Next
         Controls.AddRange({Button1, Button2, Button3, ListView1, ListView2})
     End Sub

@@ -43,7 +43,7 @@ Public Class Frm_Electric
 
     Public Sub New()
         ListView1.Location = New Point(10, 10)
-        ListView1.Size = New Size(400, 560)
+        ListView1.Size = New Size(400, 520)
         For i As Integer = 0 To Rows.GetLength(0) - 1
             ListView1.Items.Add(Lang(Rows(i, 4), Rows(i, 5), Rows(i, 6))).SubItems.Add("")
         Next

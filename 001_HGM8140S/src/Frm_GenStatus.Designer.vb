@@ -43,18 +43,18 @@ Partial Class Frm_GenStatus
         Me.Panel1.Size = New System.Drawing.Size(960, 560)
         Me.Panel1.Name = "Panel1"
         ' Column 1: status and remote buttons, engine, sensors.
-        Group(Me.GroupBox4, 0, 0, 300, 190, {Me.Label16, Me.PictureBox1, Me.Label17, Me.PictureBox2, Me.Label36, Me.PictureBox3, _
+        Group(Me.GroupBox4, 0, 0, 300, 212, {Me.Label16, Me.PictureBox1, Me.Label17, Me.PictureBox2, Me.Label36, Me.PictureBox3, _
               Me.Label18, Me.PictureBox4, Me.Label41, Me.PictureBox5, Me.Label51, Me.PictureBox6})
         Dim btn() As PictureBox = {Me.PictureBox25, Me.PictureBox28, Me.PictureBox26, Me.PictureBox27, Me.PictureBox12, Me.PictureBox23}
         For i As Integer = 0 To btn.Length - 1
-            btn(i).Location = New System.Drawing.Point(10 + i * 46, 140)
+            btn(i).Location = New System.Drawing.Point(10 + i * 46, 164)
             btn(i).Size = New System.Drawing.Size(40, 40)
             btn(i).SizeMode = PictureBoxSizeMode.CenterImage
             btn(i).BorderStyle = BorderStyle.FixedSingle
             Me.GroupBox4.Controls.Add(btn(i))
         Next
-        Group(Me.GroupBox2, 0, 195, 300, 120, {Me.Label110, Me.Label120, Me.Label113, Me.Label121, Me.Label114, Me.Label122, Me.Label44, Me.Label123})
-        Group(Me.GroupBox1, 0, 320, 300, 200, {Me.Label27, Me.Label124, Me.Label28, Me.Label125, Me.Label29, Me.Label126, Me.Label47, Me.Label127, _
+        Group(Me.GroupBox2, 0, 217, 300, 120, {Me.Label110, Me.Label120, Me.Label113, Me.Label121, Me.Label114, Me.Label122, Me.Label44, Me.Label123})
+        Group(Me.GroupBox1, 0, 342, 300, 196, {Me.Label27, Me.Label124, Me.Label28, Me.Label125, Me.Label29, Me.Label126, Me.Label47, Me.Label127, _
               Me.Label60, Me.Label128, Me.Label59, Me.Label129, Me.Label58, Me.Label130})
         ' Column 2: more engine info, alarms.
         Group(Me.GroupBox11, 320, 0, 300, 270, {Me.Label104, Me.Label1, Me.Label105, Me.Label2, Me.Label107, Me.Label6, Me.Label109, Me.Label4, _
