@@ -20,10 +20,6 @@ Public Class Frm_Event
         Controls.AddRange({Button1, Button2, ListView1})
     End Sub
 
-    Private Sub Frm_Event_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        ShowRecords()
-    End Sub
-
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         ComCmd.ReadEventLog = True
         Timer1.Enabled = True
