@@ -45,7 +45,9 @@ Public Class ReadLogTests
 
     ''' <summary>Opens the form with the given saved chart choices and, if given, a log through ToolStripButton1.</summary>
     Private Function Start(ByVal s0 As SByte, ByVal s1 As SByte, ByVal s2 As SByte, Optional ByVal log As String = Nothing) As ReadLogForm
-        Settings.Series0 = s0 : Settings.Series1 = s1 : Settings.Series2 = s2
+        ' Each test starts as the program does: no log yet, simplified Chinese (the runner's first
+        ' argument is no number, so Load picks 0 as well).
+        Settings.Language = 0 : Settings.Series0 = s0 : Settings.Series1 = s1 : Settings.Series2 = s2
         Settings.Save()
         DisplayData = Nothing
         Dim f As ReadLogForm = Global.ReadLog.My.MyProject.Forms.Frm_ReadLog
