@@ -161,10 +161,11 @@ namespace HGM9X00.Tests
             Assert(Wait(() => !d.Visible), "dialog stays " + text);
         }
 
-        /// <summary>Clicks the menu item and names path in the file dialog it opens.</summary>
+        /// <summary>Clicks the menu item, names path in the file dialog it opens and waits for the item's work.</summary>
         public void Choose(ToolStripItem item, FileDialog dialog, string path)
         {
-            Post(() => item.PerformClick());
+            bool done = false;
+            Post(() => { item.PerformClick(); done = true; });
             Assert(Wait(() => Application.OpenForms.Cast<Form>().Any(f => f.Modal && f.Visible)), "no file dialog");
             Do(() =>
             {
@@ -172,7 +173,7 @@ namespace HGM9X00.Tests
                 ((ComboBox)field("fileNameComboBox")).Text = path;
                 ((Button)field("openSaveButton")).PerformClick();
             });
-            Assert(Wait(() => !Application.OpenForms.Cast<Form>().Any(f => f.Modal && f.Visible)), "file dialog stays");
+            Assert(Wait(() => done), "file dialog stays");
         }
 
         /// <summary>Reads (value &lt; 0) or writes a holding register of the stand-in over Modbus TCP, apart from the program's link.</summary>
