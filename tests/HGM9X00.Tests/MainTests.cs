@@ -109,8 +109,7 @@ namespace HGM9X00.Tests
         {
             var f = app.Open(offer: true);
             app.Answer("通讯已连接，是否读取配置？", "Cancel");
-            Assert.True(app.Wait(() => f.ToolStripStatusLabel2.Text == "已连接 - CHP150" && f.ToolStripButton9.Enabled));
-            Assert.True(Define.FirstConnect);
+            Assert.True(app.Wait(() => f.ToolStripStatusLabel2.Text == "已连接 - CHP150" && f.ToolStripButton9.Enabled && Define.FirstConnect));
         }
 
         [Fact]
