@@ -329,7 +329,7 @@ namespace HGM9X00
                 // 如果有通讯报错, 检查模块
                 if (SmartGen.Common.ComData_Err | SmartGen.Common.ReadContrName)
                 {
-                    // A failed data exchange triggers a new module query. Whether that query
+                    // A failed data exchange, or a changed model code (ReadContrName), triggers a new module query. Whether that query
                     // succeeds decides if polling continues at all.
                     var res = Common.ReadMoudleInfo();
                     if (res)
