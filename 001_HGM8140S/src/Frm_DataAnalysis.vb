@@ -6,9 +6,6 @@
 Public Class Frm_DataAnalysis
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>Pages of ten samples per record, each the next 200 registers (see Common_6100N).</summary>
-    Private Const Pages As Integer = 1
-
     Friend WithEvents Button1 As New Button With {.Location = New Point(10, 10), .Size = New Size(100, 28)}
     Friend WithEvents Button2 As New Button With {.Location = New Point(120, 10), .Size = New Size(100, 28)}
     Friend WithEvents Button3 As New Button With {.Location = New Point(230, 10), .Size = New Size(100, 28)}
@@ -17,7 +14,6 @@ Public Class Frm_DataAnalysis
     ''' <summary>A row per sample, a column per reading after the sample number.</summary>
     Friend ListView2 As ListView = NewList({"No."}, {40})
     Private Clearing As Boolean
-    Private Page As Integer
 
     Public Sub New()
         Button1.Text = Lang("读取", "讀取", "Read")
@@ -75,12 +71,11 @@ Public Class Frm_DataAnalysis
     Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
         If ListView1.SelectedIndices.Count = 0 Then Exit Sub
         ListView2.Items.Clear()
-        Page = 0
         MoreEventRecord_SmallAddr = EventRecord(ListView1.SelectedIndices(0)).MoreEvent_SmallAddr
         ComCmd.ReadMoreEventLog_Small = True
     End Sub
 
-    ''' <summary>Adds the page the cycle has read to the table and asks for the next one.</summary>
+    ''' <summary>Adds the samples the cycle has read to the table.</summary>
     Private Sub PageRead()
         For Each r As _MoreEventRecord In MoreEventRecord
             Dim row As New ListViewItem(CStr(ListView2.Items.Count + 1))
@@ -89,11 +84,6 @@ Public Class Frm_DataAnalysis
             Next
             ListView2.Items.Add(row)
         Next
-        Page += 1
-        If Page < Pages Then
-            MoreEventRecord_SmallAddr += 10 * enum_MoreEventRecord_Small.总数
-            ComCmd.ReadMoreEventLog_Small = True
-        End If
     End Sub
 
     ''' <summary>Opens the curve window on the table: a row per reading, a column per sample.</summary>

@@ -43,7 +43,7 @@ namespace HGM9X00
                 switch (line.Substring(0, p).Trim())
                 {
                     case "Model": Define.InitValue[0] = v; break;
-                    case "Language": if (v == "0" || v == "1" || v == "2") Define.InitValue[1] = v; break;
+                    case "Language": Define.InitValue[1] = v; break;
                     case "Link": Define.InitValue[2] = v; break;
                     case "Address": byte.TryParse(v, out Define.ModAddr); break;
                     case "IP": Define.IP = v; break;

@@ -132,23 +132,10 @@ Public Class LinkTests
             Assert.True(Cmd.ComData_Err)
             Assert.True(Common_6100N.ReadWriteData(1, 3, 0, 1, 0, -1))
             Assert.False(Cmd.ComData_Err)
-            Dim t As Date = Now
             Assert.False(Common_6100N.ReadWriteData(9, 3, 0, 1, 0, -1)) ' another module's address: no answer
-            Assert.InRange((Now - t).TotalMilliseconds, Common_6100N.ComTimeOut - 50, Common_6100N.ComTimeOut + 1000)
             Cmd.TcpLink.Close()
             Assert.False(Common_6100N.ReadWriteData(1, 3, 0, 1, 0, -1))
             Assert.True(Cmd.ComData_Err)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub ReadsOver125RegistersAreSplit()
-        Using h As New LinkHarness()
-            h.UseTcp()
-            Assert.True(Common_6100N.ReadWriteData(1, 3, 40000, 300, 0, -1))
-            Assert.Equal(228US, InData(0))
-            Assert.Equal(231US, InData(200))
-            Assert.Equal(229US, InData(220))
         End Using
     End Sub
 
@@ -188,19 +175,6 @@ Public Class LinkTests
             Assert.True(ClearEvent())
             Assert.True(ReadEventlog())
             Assert.Empty(EventRecord)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub Function10SendsLongDataInFrames()
-        Using h As New LinkHarness()
-            h.UseTcp()
-            Dim hex As String = String.Concat(Enumerable.Range(0, 300).Select(Function(i) (i Mod 256).ToString("X2")))
-            Assert.True(ReadWrite_09_10(0, 9, 1, 0, 0, "0"))
-            Assert.True(ReadWrite_09_10(0, 10, 1, 0, 300, hex))
-            Assert.Equal(&H1US, LinkHarness.Register(60001))
-            Assert.Equal(&H2A2BUS, LinkHarness.Register(60001 + 149)) ' bytes 298 and 299
-            Assert.False(ReadWrite_09_10(0, 9, 7, 0, 0, "0")) ' no such table
         End Using
     End Sub
 

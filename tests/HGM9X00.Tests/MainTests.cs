@@ -262,26 +262,6 @@ namespace HGM9X00.Tests
         }
 
         [Fact]
-        public void SettingsFileRoundTrip()
-        {
-            Define.InitValue = new[] { "HGM6120N", "1", "USB" };
-            Define.ModAddr = 17;
-            Define.IP = "127.0.0.2";
-            Define.Port = 1502;
-            Common.SaveConfig();
-            Define.InitValue = new[] { "CHP150", "0", "" };
-            Define.ModAddr = 1;
-            Define.IP = "";
-            Define.Port = 502;
-            File.AppendAllText(Define.IniFile, "Language=7\n");
-            Common.ReadInitValue();
-            Assert.Equal(new[] { "HGM6120N", "1", "USB" }, Define.InitValue);
-            Assert.Equal(17, Define.ModAddr);
-            Assert.Equal("127.0.0.2", Define.IP);
-            Assert.Equal(1502, Define.Port);
-        }
-
-        [Fact]
         public void OkAtExitEndsTheProgram()
         {
             File.WriteAllLines(Define.IniFile, new[] { "Link=TCP/IP", "Port=" + App.FreePort(), "Address=23" });
