@@ -349,6 +349,7 @@ Public Class Frm_ReadLog
         ListBox3.Items.Clear()
         ListBox4.Items.Clear()
         ListBox5.Items.Clear()
+        ReDim ActionStr(5, 50)
 
     End Sub
 

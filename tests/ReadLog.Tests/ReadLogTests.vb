@@ -53,15 +53,18 @@ Public Class ReadLogTests
         Dim f As ReadLogForm = Global.ReadLog.My.MyProject.Forms.Frm_ReadLog
         f.Show()
         Application.DoEvents()
-        If log IsNot Nothing Then
-            OnDialog(Sub(d)
-                         d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = log
-                         CType(d.AcceptButton, Button).PerformClick()
-                     End Sub)
-            f.ToolStripButton1.PerformClick()
-        End If
+        If log IsNot Nothing Then OpenLog(f, log)
         Return f
     End Function
+
+    ''' <summary>Opens a log through ToolStripButton1.</summary>
+    Private Sub OpenLog(ByVal f As ReadLogForm, ByVal log As String)
+        OnDialog(Sub(d)
+                     d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = log
+                     CType(d.AcceptButton, Button).PerformClick()
+                 End Sub)
+        f.ToolStripButton1.PerformClick()
+    End Sub
 
     ''' <summary>The message of the message box that acting raises (which is then closed).</summary>
     Private Function MessageOf(ByVal act As Action) As String
@@ -212,7 +215,8 @@ Public Class ReadLogTests
 
     <Fact>
     Public Sub Click_LoadsTheRecordAndSortsItsAlarmBitsByWord()
-        Dim f = Start(21, -1, -1, WriteLog(3, 0))
+        Dim log As String = WriteLog(3, 0)
+        Dim f = Start(21, -1, -1, log)
         Try
             ClickRecord(f, 1)
             Assert.Equal("2023-05-06 12:30:01", f.lblTime.Text)
@@ -222,6 +226,11 @@ Public Class ReadLogTests
             Assert.Equal({"第8字第3位报警"}, f.ListBox2.Items.Cast(Of String)())
             Assert.Empty(f.ListBox3.Items)
             Assert.Empty(f.ListBox4.Items)
+            Assert.Equal({"第34字第15位报警"}, f.ListBox5.Items.Cast(Of String)())
+            ' Opened again, the same click fills the cleared lists again.
+            OpenLog(f, log)
+            ClickRecord(f, 1)
+            Assert.Equal({"第1字第0位报警", "第7字第15位报警"}, f.ListBox1.Items.Cast(Of String)())
             Assert.Equal({"第34字第15位报警"}, f.ListBox5.Items.Cast(Of String)())
             ' A record without alarms empties the lists.
             ClickRecord(f, 2)
