@@ -17,9 +17,10 @@ namespace HGM9X00
         public static string UsbPort = "/dev/ttyACM0";
         public static System.IO.Ports.SerialPort COM = new System.IO.Ports.SerialPort();
 
-        /// <summary>The model chosen for configuration, and the one built for the module when that differs.</summary>
+        /// <summary>The model chosen for configuration, and the one built for the module when that differs
+        /// (an empty one at first, whose empty ContrMonitorName makes the timer build it).</summary>
         public static SmartGen.Common CurrentContr;
-        public static SmartGen.Common CurrentMonitorContr;
+        public static SmartGen.Common CurrentMonitorContr = new SmartGen.Common();
         /// <summary>The name of the module found on the link (ReadMoudleInfo).</summary>
         public static string CurrentMonitorModuleName = "";
 
@@ -30,7 +31,8 @@ namespace HGM9X00
         /// <summary>Set by FrmWarning when the user confirms a write.</summary>
         public static bool IfWriteConfig;
         public static bool WriteZiKuFlag;
-        public static SmartGen.Common._ComCmd ComCmd;
+        /// <summary>The commands the model's cycle reads (SmartGen.Common.ComCmd itself).</summary>
+        public static ref SmartGen.Common._ComCmd ComCmd => ref SmartGen.Common.ComCmd;
         /// <summary>The keys typed so far of the Ctrl+J, Ctrl+Z sequence.</summary>
         public static string KeyName = "";
 

@@ -168,6 +168,25 @@ namespace HGM9X00.Tests
         }
 
         [Fact]
+        public void AnHGM6120NModuleIsPolledThroughTheMonitorController()
+        {
+            int model = HGM8140S.Mod_Enum_6100N.Addr_Monitor + (int)HGM8140S.Mod_Enum_6100N.Monitor.控制器型号;
+            app.Register(model, 10);
+            try
+            {
+                var f = app.Open();
+                Assert.True(app.Wait(() => f.ToolStripStatusLabel2.Text == "已连接 - HGM6120N"));
+                app.Do(() => f.TreeView1.SelectedNode = f.TreeView1.Nodes[1].Nodes["Electricity Display"]);
+                app.Register(HGM8140S.Mod_Enum_6100N.Addr_Monitor + (int)HGM8140S.Mod_Enum_6100N.Monitor.发电UA, 250);
+                Assert.True(app.Wait(() => App.All(SmartGen.Common.fr).OfType<ListView>().Single().Items[0].SubItems[1].Text == "250 V"));
+            }
+            finally
+            {
+                app.Register(model, 11);
+            }
+        }
+
+        [Fact]
         public void WriteConfigurationAsksAndChecksThePassword()
         {
             app.Register(Reg, 5);
