@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The module's stored records: Read lists them (the cycle's ReadMoreEventLog_Big), choosing one
-''' reads its samples page by page into a table of the twenty readings of
+''' reads its samples into a table of the twenty readings of
 ''' enum_MoreEventRecord_Small, Clear empties the store, and Curve plots the table in Frm_ReadLog.
 ''' </summary>
 Public Class Frm_DataAnalysis
@@ -58,14 +58,8 @@ Public Class Frm_DataAnalysis
             Exit Sub
         End If
         Timer1.Enabled = False
-        ListView1.Items.Clear()
         ListView2.Items.Clear()
-        If EventRecord Is Nothing Then Exit Sub
-        For i As Integer = 0 To EventRecord.Length - 1
-            With EventRecord(i)
-                ListView1.Items.Add(New ListViewItem({CStr(i + 1), .EventType, .EventItem, .EventDate, .EventTime}))
-            End With
-        Next
+        Frm_Event.ShowRecords(ListView1)
     End Sub
 
     Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged

@@ -40,15 +40,16 @@ Public Class Frm_Event
             Exit Sub
         End If
         Timer1.Enabled = False
-        ShowRecords()
+        ShowRecords(ListView1)
     End Sub
 
-    Private Sub ShowRecords()
-        ListView1.Items.Clear()
+    ''' <summary>Lists EventRecord in list, a row a record; Frm_DataAnalysis lists its records the same way.</summary>
+    Friend Shared Sub ShowRecords(ByVal list As ListView)
+        list.Items.Clear()
         If EventRecord Is Nothing Then Exit Sub
         For i As Integer = 0 To EventRecord.Length - 1
             With EventRecord(i)
-                ListView1.Items.Add(New ListViewItem({CStr(i + 1), .EventType, .EventItem, .EventDate, .EventTime}))
+                list.Items.Add(New ListViewItem({CStr(i + 1), .EventType, .EventItem, .EventDate, .EventTime}))
             End With
         Next
     End Sub
