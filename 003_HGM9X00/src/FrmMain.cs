@@ -450,15 +450,16 @@ namespace HGM9X00
             }
 
             // When the connected module differs from the selected model, the model is switched to
-            // the module. Only CHP150 and HGM6120N can be loaded; any other module stops the read.
+            // the module. Only CHP150 and HGM6120N can be loaded; any other module stops the read
+            // and keeps the selected model.
             if (Microsoft.VisualBasic.Strings.StrComp(Define.InitValue[0], Define.CurrentMonitorModuleName) != 0)
             {
-                Define.InitValue[0] = Define.CurrentMonitorModuleName;
                 switch (Define.CurrentMonitorModuleName ?? "")
                 {
                     case "CHP150":
                     case "HGM6120N":
                         {
+                            Define.InitValue[0] = Define.CurrentMonitorModuleName;
                             SmartGen.Common.Frm_MDI = this;
                             SmartGen.Common.TopLable = Label1;
                             SmartGen.Common.ProgressBar = ToolStripProgressBar1;
@@ -537,8 +538,8 @@ namespace HGM9X00
                             }
                         }
 
-                        var warnfr = new FrmWarning();
-                        warnfr.ShowDialog();
+                        using (var warnfr = new FrmWarning())
+                            warnfr.ShowDialog();
                         // The warning dialog sets IfWriteConfig. The write is queued only when the
                         // user confirms it there.
                         if (!Define.IfWriteConfig)

@@ -151,9 +151,14 @@ namespace HGM9X00.Tests
             {
                 app.Do(() => SmartGen.Common.ReadContrName = true);
                 Assert.True(app.Wait(() => Define.CurrentMonitorModuleName == "Unknown 12"));
-                app.Post(() => f.ToolStripButton9.PerformClick());
-                app.Answer("请选择正确的控制器型号", "OK");
-                Assert.False(SmartGen.Common.ComCmd.RConfig);
+                // A second press is refused the same way: the selected model stays.
+                for (int press = 0; press < 2; press++)
+                {
+                    app.Post(() => f.ToolStripButton9.PerformClick());
+                    app.Answer("请选择正确的控制器型号", "OK");
+                    Assert.False(SmartGen.Common.ComCmd.RConfig);
+                }
+                Assert.Equal("CHP150", Define.InitValue[0]);
             }
             finally
             {
