@@ -19,11 +19,14 @@ Public Class Frm_ReadLog
         If openFile.ShowDialog = DialogResult.OK Then
             FileName = openFile.FileName
             ToolStripLabel1.Text = FileName
-            sw = New FileStream(FileName, FileMode.Open)
+            sw = New FileStream(FileName, FileMode.Open, FileAccess.Read)
             ReDim ArrByte(sw.Length - 1)
             Initlbl()
             sw.Read(ArrByte, 0, ArrByte.Length)
             sw.Seek(0, SeekOrigin.Begin)
+            ' The stream is closed as soon as its bytes are read, so nothing below can leave the
+            ' file locked.
+            If sw IsNot Nothing Then sw.Close()
 
             ' Each record is 570 bytes: 285 little-endian 16-bit words (200 + 85). Only whole
             ' records become rows, so a 1200-byte file gives 2 rows and the trim below drops its
@@ -136,7 +139,6 @@ Public Class Frm_ReadLog
                 AxTChart1.Axis.Bottom.SetMinMax(0, 100)
                 AxTChart1.Legend.Visible = False
             End If
-            If sw IsNot Nothing Then sw.Close()
         End If
     End Sub
 
@@ -391,7 +393,7 @@ Public Class Frm_ReadLog
 
         lbl_KW.Text = DisplayData(index, 109) & " kW"
         lbl_Kvar.Text = DisplayData(index, 117) & " kvar"
-        lbl_KV.Text = DisplayData(index, 117) & " kVA"
+        lbl_KV.Text = DisplayData(index, 125) & " kVA"
         lbl_PF.Text = DisplayData(index, 130)
         lbl_speed.Text = DisplayData(index, 141) & " r/min"
 
@@ -403,7 +405,7 @@ Public Class Frm_ReadLog
         lbl_Level.Text = DisplayData(index, 153) & " %"
 
         lbl_kbc1.Text = DisplayData(index, 157)
-        lbl_kbc2.Text = DisplayData(index, 157)
+        lbl_kbc2.Text = DisplayData(index, 159)
 
     End Sub
 

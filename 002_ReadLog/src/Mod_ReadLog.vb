@@ -18,7 +18,7 @@ Module Mod_ReadLog
 
     ''' <summary>The quantities LoadValue shows, in its order, and the words it reads them from.</summary>
     Private ReadOnly ItemWord() As Integer = {55, 56, 57, 58, 59, 60, 64, 75, 76, 77, 78, 79, 80, 84, 95, 96, 97,
-        109, 117, 117, 130, 141, 142, 143, 149, 151, 153, 157, 157}
+        109, 117, 125, 130, 141, 142, 143, 149, 151, 153, 157, 159}
     Private ReadOnly ItemName_C() As String = {"市电UAB", "市电UBC", "市电UCA", "市电UA", "市电UB", "市电UC", "市电频率",
         "发电UAB", "发电UBC", "发电UCA", "发电UA", "发电UB", "发电UC", "发电频率", "A相电流", "B相电流", "C相电流",
         "有功功率", "无功功率", "视在功率", "功率因数", "转速", "电池电压", "充电机电压", "水温", "油压", "液位",

@@ -9,7 +9,8 @@ Public Class ReadLogTests
     Private ReadOnly TempDir As String = Path.Combine(Path.GetTempPath(), "readlog_tests")
 
     ''' <summary>A log of rows records and extra stray bytes. Record r: speed (word 141) 1500 + r,
-    ''' battery (142) 4660 (bytes 34h 12h), time 2023-05-06 12:30:r; record 1 also has alarm
+    ''' battery (142) 4660 (bytes 34h 12h), reactive and apparent power (117, 125) 30 and 50,
+    ''' sensors 1 and 2 (157, 159) 7 and 9, time 2023-05-06 12:30:r; record 1 also has alarm
     ''' bits in words 1, 7, 8 and 34.</summary>
     Private Function WriteLog(ByVal rows As Integer, ByVal extra As Integer) As String
         Dim b(rows * 570 + extra - 1) As Byte
@@ -19,6 +20,7 @@ Public Class ReadLogTests
                   End Sub
         For r As Integer = 0 To rows - 1
             put(r, 141, 1500 + r) : put(r, 142, &H1234)
+            put(r, 117, 30) : put(r, 125, 50) : put(r, 157, 7) : put(r, 159, 9)
             put(r, 225, 23) : put(r, 226, 5) : put(r, 227, 6) : put(r, 229, 12) : put(r, 230, 30) : put(r, 231, r)
         Next
         If rows > 1 Then put(1, 1, 1) : put(1, 7, &H8000) : put(1, 8, 8) : put(1, 34, &H8000)
@@ -138,7 +140,11 @@ Public Class ReadLogTests
 
     <Fact>
     Public Sub OpenLog_MakesWholeRecordsPlotsCheckedAndListsRecords()
-        Dim f = Start(21, -1, -1, WriteLog(3, 100))
+        ' The log is held open for reading only elsewhere, as a read-only file is: it is still read.
+        Dim log As String = WriteLog(3, 100)
+        Dim held As New FileStream(log, FileMode.Open, FileAccess.Read, FileShare.Read)
+        Dim f = Start(21, -1, -1, log)
+        held.Close()
         Try
             Assert.Equal(3, DisplayData.GetLength(0))
             Assert.Equal(285, DisplayData.GetLength(1))
@@ -222,6 +228,7 @@ Public Class ReadLogTests
             Assert.Equal("2023-05-06 12:30:01", f.lblTime.Text)
             Assert.Equal("1501 r/min", f.lbl_speed.Text)
             Assert.Equal("4660 V", f.lbl_dcDY.Text)
+            Assert.Equal({"30 kvar", "50 kVA", "7", "9"}, {f.lbl_Kvar.Text, f.lbl_KV.Text, f.lbl_kbc1.Text, f.lbl_kbc2.Text})
             Assert.Equal({"第1字第0位报警", "第7字第15位报警"}, f.ListBox1.Items.Cast(Of String)())
             Assert.Equal({"第8字第3位报警"}, f.ListBox2.Items.Cast(Of String)())
             Assert.Empty(f.ListBox3.Items)
