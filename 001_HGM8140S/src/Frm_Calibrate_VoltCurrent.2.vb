@@ -140,8 +140,9 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Label24.Text = "x x x"
         Else
             Label24.Text = Format(RValue.SensorD(0) / 10, "#0.0")
-            ' Val of the just-formatted label gives the same one-decimal number that is shown.
-            Me.DisplayText(Label24, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(0).Value), Val(Label24.Text))
+            ' CDbl reads the just-formatted label back in the same culture, so it gives the
+            ' one-decimal number that is shown.
+            Me.DisplayText(Label24, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(0).Value), CDbl(Label24.Text))
         End If
 
         If RValue.SensorD(1) = (+32767) Then
@@ -150,7 +151,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Label19.Text = "x x x"
         Else
             Label19.Text = Format(RValue.SensorD(1) / 10, "#0.0")
-            Me.DisplayText(Label19, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(1).Value), Val(Label19.Text))
+            Me.DisplayText(Label19, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(1).Value), CDbl(Label19.Text))
         End If
 
         If RValue.SensorD(2) = (+32767) Then
@@ -159,7 +160,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Label21.Text = "x x x"
         Else
             Label21.Text = Format(RValue.SensorD(2) / 10, "#0.0")
-            Me.DisplayText(Label21, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(2).Value), Val(Label21.Text))
+            Me.DisplayText(Label21, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(2).Value), CDbl(Label21.Text))
         End If
 
 
@@ -169,7 +170,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Label31.Text = "x x x"
         Else
             Label31.Text = Format(RValue.SensorD(3) / 10, "#0.0")
-            Me.DisplayText(Label31, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(3).Value), Val(Label31.Text))
+            Me.DisplayText(Label31, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(3).Value), CDbl(Label31.Text))
         End If
 
 
@@ -179,7 +180,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Label33.Text = "x x x"
         Else
             Label33.Text = Format(RValue.SensorD(4) / 10, "#0.0")
-            Me.DisplayText(Label33, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(4).Value), Val(Label33.Text))
+            Me.DisplayText(Label33, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(4).Value), CDbl(Label33.Text))
         End If
 
         If RValue.SensorD(5) = (+32767) Then
@@ -188,7 +189,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Label35.Text = "x x x"
         Else
             Label35.Text = Format(RValue.SensorD(5) / 10, "#0.0")
-            Me.DisplayText(Label35, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(5).Value), Val(Label35.Text))
+            Me.DisplayText(Label35, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(5).Value), CDbl(Label35.Text))
         End If
 
         If RValue.SensorD(6) = (+32767) Then
@@ -197,7 +198,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Label39.Text = "x x x"
         Else
             Label39.Text = Format(RValue.SensorD(6) / 10, "#0.0")
-            Me.DisplayText(Label39, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(6).Value), Val(Label39.Text))
+            Me.DisplayText(Label39, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(6).Value), CDbl(Label39.Text))
         End If
         '****************************************传感器多路***********************************************
         '****************************************励磁电流***********************************************
@@ -216,8 +217,8 @@ Partial Public Class Frm_Calibrate_VoltCurrent
 
         Label29.Text = SharedFun.GetMonitorValue(RValue.DCVolt(0), 1)
         Label37.Text = SharedFun.GetMonitorValue(RValue.DCVolt(1), 1)
-        Me.DisplayText(Label29, CDbl(NumericUpDown17.Value), CDbl(NumericUpDown15.Value), Val(Label29.Text))
-        Me.DisplayText(Label37, CDbl(NumericUpDown17.Value), CDbl(NumericUpDown19.Value), Val(Label37.Text))
+        Me.DisplayText(Label29, CDbl(NumericUpDown17.Value), CDbl(NumericUpDown15.Value), CDbl(Label29.Text))
+        Me.DisplayText(Label37, CDbl(NumericUpDown17.Value), CDbl(NumericUpDown19.Value), CDbl(Label37.Text))
         Me.DisplayText(Label26, CDbl(NumericUpDown17.Value), CDbl(NumericUpDown21.Value), Val(Label26.Text))
 
     End Sub

@@ -86,7 +86,7 @@ Public Class Frm_DataAnalysis
         Dim data(n - 1, ListView2.Items.Count - 1) As Double
         For k As Integer = 0 To ListView2.Items.Count - 1
             For i As Integer = 0 To n - 1
-                data(i, k) = Val(ListView2.Items(k).SubItems(i + 1).Text)
+                data(i, k) = CDbl(ListView2.Items(k).SubItems(i + 1).Text)
             Next
         Next
         Dim f As New Frm_ReadLog()

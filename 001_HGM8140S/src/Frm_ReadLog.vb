@@ -78,6 +78,8 @@ Public Class Frm_ReadLog
             AxTChart1.Series(2).Clear()
         End If
 
+        ' The range is set once every saved slot is loaded.
+        SetTChart_MaxMin()
         ' With no slot in use, series 0 stays active but empty so that the chart still draws axes
         ' at 0 to 3000 by 0 to 100, without a legend.
         If My.Settings.Series0 = -1 And My.Settings.Series1 = -1 And My.Settings.Series2 = -1 Then
@@ -181,7 +183,9 @@ Public Class Frm_ReadLog
             DateTime(i) = DisplayData(index, i)
         Next
         Series.AddArray(Values.Length, DateTime, Values)
-        SetTChart_MaxMin()
+        ' While Load restores the saved slots, a later slot is not loaded yet, so Load sets the
+        ' range itself once they all are.
+        If FrmLoad Then SetTChart_MaxMin()
         AxTChart1.Legend.Visible = True
     End Sub
 
@@ -224,15 +228,16 @@ Public Class Frm_ReadLog
                 End If
             End If
         Next
-        ' The floors are applied first and the range is then widened. With all values between 0
-        ' and 250, MinY becomes -20 and MaxY 300, giving a left axis from -18 to 330.
+        ' The floors are applied first and the range is then widened by 10% on both sides. With all
+        ' values between 0 and 250, MinY becomes -20 and MaxY 300, giving a left axis from -22 to
+        ' 330; a lowest value of -100 gives -110.
         If MinY = 0 Then
             MinY = -20
         End If
         If MaxY < 300 Then
             MaxY = 300
         End If
-        AxTChart1.Axis.Left.SetMinMax(MinY * 0.9, MaxY * 1.1)
+        AxTChart1.Axis.Left.SetMinMax(MinY * 1.1, MaxY * 1.1)
         ' The bottom axis always shows sample positions -1 to 20, whatever the row length.
         AxTChart1.Axis.Bottom.SetMinMax(-1, 20)
     End Sub

@@ -115,9 +115,12 @@ Module Mod_ZiKu
 
         Dim StrWordAll As String = StrWord + OtherWord
         If Len(tempStr) > 0 Then
+            ' A label holds 20 bytes (40 hex digits): the first character that does not fit in full
+            ' ends it.
             For N = 1 To Len(tempStr)   '转换成汉字编码字符串
                 Temp_Str = Mid(tempStr, N, 1)
                 If AscW(Temp_Str) >= 128 Or Asc(Temp_Str) < 0 Then
+                    If Len(B) > 36 Then Exit For
                     Position = InStr(StrWordAll, Temp_Str)
                     If Position = 0 Then
                         ' Two spaces are used when the character is not found in StrWord &
@@ -129,13 +132,14 @@ Module Mod_ZiKu
                         B &= Right("00" & Hex(CLng("&H8000") + Position - 1), 4)
                     End If
                 Else
+                    If Len(B) > 38 Then Exit For
                     B &= Right("00" & Hex(Asc(Temp_Str)), 2)
                 End If
             Next
 
 
-            ' Pads with spaces to at least 40 hex digits, which is 20 bytes or the 10 registers
-            ' each label uses.
+            ' Pads with spaces to 40 hex digits, which is 20 bytes or the 10 registers each label
+            ' uses.
             For N = Len(B) To 20 * 2 - 1 Step 2
                 B &= "20"
             Next
@@ -180,9 +184,10 @@ Module Mod_ZiKu
         For I = 0 To 19
 
             ' A byte of 128 or more starts a two-byte position code. For example, bytes &H80, &H02
-            ' decode to position 3. The second byte is consumed by the extra I += 1.
+            ' decode to position 3. The second byte is consumed by the extra I += 1. A code byte in
+            ' the last place has lost its second byte and is dropped.
             If R(I) >= 128 Then
-                tempStr &= Mid(StrWordAll, (R(I) - 128) * 256 + R(I + 1) + 1, 1)
+                If I < 19 Then tempStr &= Mid(StrWordAll, (R(I) - 128) * 256 + R(I + 1) + 1, 1)
                 I += 1
             Else
                 tempStr &= ChrW(R(I))
@@ -256,7 +261,7 @@ Module Mod_ZiKu
         Dim StrTemp As String
         Dim Zky(23) As Byte
         Dim ZHi As Integer
-        Dim ReadDdress As UInt32
+        Dim ReadDdress As Long
         Dim i As Byte
         Dim FileLen As Long
         Dim sb As New System.Text.StringBuilder
@@ -264,8 +269,7 @@ Module Mod_ZiKu
         ZHi = 0
 
         ' Each glyph takes 24 bytes in the file, counted from code &H3000. For example, &H3001
-        ' starts at byte 24. A code below &H3000 gives a negative offset, which the unsigned
-        ' ReadDdress cannot hold.
+        ' starts at byte 24. A code below &H3000 gives a negative offset.
         ReadDdress = (StrUcode - &H3000) * 24L
 
         StrTemp = Application.StartupPath & "\hzk12f.dat"
@@ -276,9 +280,9 @@ Module Mod_ZiKu
             ReDim FZiKuData(FileLen - 1)
             fp.Read(FZiKuData, 0, FZiKuData.Length)
             fp.Close()
-            If ReadDdress >= FZiKuData.Length Then
-                ' An all-zero glyph is returned when the file is missing or the offset is past its
-                ' end.
+            If ReadDdress < 0 Or ReadDdress >= FZiKuData.Length Then
+                ' An all-zero glyph is returned when the file is missing or the offset is before its
+                ' start or past its end.
                 Return "000000000000000000000000000000000000000000000000"
             End If
         Else

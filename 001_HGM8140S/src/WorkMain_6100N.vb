@@ -143,7 +143,7 @@ Module WorkMain_6100N
                                 WorkNum = 5
                             ElseIf ComCmd.ReadEventLog Then
                                 WorkNum = 6
-                            ElseIf ComCmd.RConfig Then
+                            ElseIf ComCmd.ClrEventLog Then
                                 WorkNum = 7
                             ElseIf ComCmd.WriteJZData = &HFFFFFFFFFFFFFFFFUL Then
                                 WorkNum = 8
@@ -193,7 +193,7 @@ Module WorkMain_6100N
                 If ComCmd.RConfig Then '读取配置中......
                     ' The second argument rises with each block toward the 100 set once the
                     ' last block is read.
-                    If ReadConfig(BigConfig_1000, 73) = False Then
+                    If ReadConfig(BigConfig_1000, 20) = False Then
                         ' Both outcomes put entry 73 back to its initial value, so the value
                         ' just read from the module does not stay in entry 73.
                         RestoreInitPassword()
@@ -439,7 +439,7 @@ Module WorkMain_6100N
                         Case Else '密码正确
                             If ClearMoreEvent() = False Then
                                 MsgBox(Info(info_Text.清除历史记录失败), MsgBoxStyle.Information, Info(info_Text.提示))
-                                ComCmd.ClrEventLog = False
+                                ComCmd.ClrMoreEventLog = False
                             Else
                                 MsgBox(Info(info_Text.清除历史记录成功), MsgBoxStyle.Information, Info(info_Text.提示))
                             End If

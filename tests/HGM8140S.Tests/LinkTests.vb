@@ -57,15 +57,16 @@ Public Class LinkTests
             h.Model.Main_Cycle()
             Assert.True(h.Cycle(Function() StrWord IsNot Nothing)) ' the font table is read first over USB
             Assert.StartsWith("油压温度", StrWord)
-            Config_String.开关量输入口1显示字符串 = "机油"
+            Config_String.开关量输入口1显示字符串 = "机油 80°C"  ' ° lies below the font file's first code
             Cmd.ComCmd.WConfig = True
             Assert.True(h.Cycle(Function() Not Cmd.ComCmd.WConfig))
-            Assert.Equal(257US, LinkHarness.Register(&H7530))
+            Assert.Equal(258US, LinkHarness.Register(&H7530))
             Assert.Equal(CUShort(AscW("机"c)), LinkHarness.Register(&H7634))
+            Assert.Equal(CUShort(AscW("°"c)), LinkHarness.Register(&H7635))
             Assert.Equal(2US, LinkHarness.Register(60000)) ' font table finished with command 2
             Assert.True(BigConfig_Strings_4000.ReadModValue())
             Config_To_Strings_Monitor()
-            Assert.Equal("机油", Monitor_String.开关量输入口1显示字符串)
+            Assert.Equal("机油 80°C", Monitor_String.开关量输入口1显示字符串)
         End Using
     End Sub
 
@@ -188,5 +189,13 @@ Public Class LinkTests
         Assert.Equal("机油 Low", Config_To_Strings_A(0))
         Strings_To_Config_A("", 10)
         Assert.Equal("", Config_To_Strings_A(10))
+        ' A label keeps to its 20 bytes: a character that does not fit in full is left out, and
+        ' the next label's registers stay as they are.
+        Strings_To_Config_A("ABCDEFGHIJKLMNOPQRS机", 0)
+        Assert.Equal("ABCDEFGHIJKLMNOPQRS", Config_To_Strings_A(0))
+        Assert.Equal(&H2020US, BigConfig_Strings_4000.ConfigList(10).IndataValue)
+        ' A code byte read in the last place has lost its second byte and is dropped.
+        BigConfig_Strings_4000.ConfigList(9).IndataValue = &H8053US
+        Assert.Equal("ABCDEFGHIJKLMNOPQRS", Config_To_Strings_A(0))
     End Sub
 End Class

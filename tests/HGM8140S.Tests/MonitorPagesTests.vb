@@ -100,6 +100,8 @@ Public Class MonitorPagesTests
             Assert.Equal({"起动失败|2024-06-10|14:45:30", "发电过流警告报警|2024-05-02|10:00:00", "紧急停机|2024-05-01|08:30:15"}, Rows(f.ListView1))
             Assert.Contains(Info(info_Text.读历史记录成功), d.Shown)
 
+            SmartGen.Common.ComCmd.ReadMonitorData = True  ' a monitor page polls meanwhile
+            Assert.True(Link.Cycle(Function() RealTimeData(Monitor.转速) = 1500))
             d.Answer = "1"                                  ' a wrong password leaves the log
             f.Button2.PerformClick()
             RunCommand(f, f.Timer1)
@@ -111,6 +113,7 @@ Public Class MonitorPagesTests
             RunCommand(f, f.Timer1)
             Assert.Empty(f.ListView1.Items)
             Assert.Contains(Info(info_Text.清除历史记录成功), d.Shown)
+            SmartGen.Common.ComCmd.ReadMonitorData = False
         End Using
     End Sub
 
@@ -245,5 +248,14 @@ Public Class MonitorPagesRulesTests
         f.ListView1.Items(2).Checked = False
         f.ListView1.Items(5).Checked = True
         Assert.Equal({1, 5, 3}, {Global.HGM8140S.My.Settings.Series0, Global.HGM8140S.My.Settings.Series1, Global.HGM8140S.My.Settings.Series2})
+        f.Close()
+        ' Opened again, all three saved readings are plotted, and a negative one stays above the axis bottom.
+        data(3, 0) = -100
+        f = New Frm_ReadLog With {.Tag = data}
+        f.Show()
+        Assert.Equal({1, 3, 5}, f.ListView1.CheckedItems.Cast(Of ListViewItem).Select(Function(i) i.Index))
+        Assert.Equal(-100, f.AxTChart1.Series(2).PointValue(0))
+        Assert.True(f.AxTChart1.Axis.Left.Minimum < -100)
+        f.Close()
     End Sub
 End Class
