@@ -10,7 +10,7 @@ namespace HGM9X00
         public static string[] InitValue = { "CHP150", "0", "" };
         /// <summary>The module's address, and the copy kept across a language switch.</summary>
         public static byte ModAddr = 1;
-        public static byte ModAddr1 = 1;
+        public static byte SavedModAddr = 1;
         /// <summary>The IP box's address, the TCP port and the USB serial device of the link.</summary>
         public static string IP = "127.0.0.1";
         public static int Port = 502;

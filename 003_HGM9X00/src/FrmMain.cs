@@ -24,11 +24,11 @@ namespace HGM9X00
         {
             // The delete keys act only while the PLC form is the active page, so Delete typed
             // elsewhere never removes ladder nodes.
-            if ((object)Define.fr != (object)HGM9X00.My.MyProject.Forms.m_Frm_PLC)
+            if (Define.fr != HGM9X00.My.MyProject.Forms.m_Frm_PLC)
                 return;
-            // Key value 46 is Delete and 8 is Backspace; either one removes whichever condition
-            // node and output node are currently selected.
-            if (e.KeyValue == 46 |  e.KeyValue == 8)
+            // Delete or Backspace removes whichever condition node and output node are currently
+            // selected.
+            if (e.KeyCode == System.Windows.Forms.Keys.Delete | e.KeyCode == System.Windows.Forms.Keys.Back)
             {
                 if (PLC_Condition_Node.CurrentNode != null)
                 {
@@ -158,15 +158,14 @@ namespace HGM9X00
             SmartGen.Common.COM = Define.COM;
             SmartGen.Common.FrmSelectCurve = new SmartGen.frm_SelectCurve();
             {
-                var withBlock = ToolStripTextBox3;
                 int l = 0;
                 // Fills the address list with 1 to 254, the same range the text handler clamps
                 // typed values to.
                 for (l = 1; l <= 254; l++)
                 {
-                    withBlock.BeginUpdate();
-                    withBlock.Items.Add(l);
-                    withBlock.EndUpdate();
+                    ToolStripTextBox3.BeginUpdate();
+                    ToolStripTextBox3.Items.Add(l);
+                    ToolStripTextBox3.EndUpdate();
                 }
             }
             SmartGen.Common.Frm_MDI = this;
@@ -244,15 +243,14 @@ namespace HGM9X00
 
         private void 端口UToolStripMenuItem_DropDownItemClicked_Click(System.Object sender, System.EventArgs e)
         {
-            int i = 0;
             byte j = 0;
             // The index starts at 0 and is a byte, so the loop assumes fewer than 256 port items.
             // The first highlighted item becomes the selected port.
-            for (j = (byte)i; j < 端口UToolStripMenuItem.DropDownItems.Count; j++)
+            for (j = 0; j < 端口UToolStripMenuItem.DropDownItems.Count; j++)
             {
                 if (端口UToolStripMenuItem.DropDownItems[j].Selected)
                 {
-                    ToolStripSplitButton1.SelectedIndex = (int)j;
+                    ToolStripSplitButton1.SelectedIndex = j;
                     break;
                 }
             }
@@ -331,8 +329,7 @@ namespace HGM9X00
                 {
                     // A failed data exchange, or a changed model code (ReadContrName), triggers a new module query. Whether that query
                     // succeeds decides if polling continues at all.
-                    var res = Common.ReadMoudleInfo();
-                    if (res)
+                    if (Common.ReadMoudleInfo())
                     {
                         // 其他模块
                         Define.OtherContr = true;
@@ -375,7 +372,7 @@ namespace HGM9X00
                         {
                             if (Microsoft.VisualBasic.Interaction.MsgBox(Common.Info(ParaSet.info_Text.通讯已连接是否读取配置), Microsoft.VisualBasic.MsgBoxStyle.OkCancel | Microsoft.VisualBasic.MsgBoxStyle.Information) == Microsoft.VisualBasic.MsgBoxResult.Ok)
                             {
-                                ToolStripButton9_Click((object)null, (System.EventArgs)null);
+                                ToolStripButton9_Click(null, null);
                             }
 
                             Define.FirstConnect = true;
@@ -434,7 +431,6 @@ namespace HGM9X00
 
         private void ToolStripButton9_Click(System.Object sender, System.EventArgs e)
         {
-            var m_Module_Name = Define.CurrentMonitorModuleName;
             ToolStripLabel4.Visible = false;
             ToolStripTextBox4.Visible = false;
             ToolStripTextBox4.Text = "";
@@ -464,11 +460,10 @@ namespace HGM9X00
                             SmartGen.Common.TopLable = Label1;
                             SmartGen.Common.ProgressBar = ToolStripProgressBar1;
                             Define.CurrentContr = new HGM8140S.HGM6100N(Define.InitValue[0], true);
-                            SmartGen.Common contr = Define.CurrentContr;
-                            System.Windows.Forms.TreeView tree = TreeView1;
+                                                        System.Windows.Forms.TreeView tree = TreeView1;
                             // LoadTree takes the tree by ref, so a local copy is passed and the
                             // result is assigned back to the field.
-                            contr.LoadTree(ref tree);
+                            Define.CurrentContr.LoadTree(ref tree);
                             TreeView1 = tree;
                             break;
                         }
@@ -580,20 +575,18 @@ namespace HGM9X00
             简体中文ToolStripMenuItem.Checked = true;
             繁体中文ToolStripMenuItem.Checked = false;
             繁体中文ToolStripMenuItem1.Checked = false;
-            Define.InitValue[1] = Microsoft.VisualBasic.CompilerServices.Conversions.ToString(0);
+            Define.InitValue[1] = "0";
             SmartGen.Common.Language = SmartGen.Common._Language.Simp_Chinese;
             // The address is saved before the language change and restored afterwards, because
             // rebuilding the tree and controls can reset the address box. ToByte throws if the box
             // holds non-numeric text.
-            Define.ModAddr1 = Microsoft.VisualBasic.CompilerServices.Conversions.ToByte(ToolStripTextBox3.Text);
-            var display_model = Define.InitValue[0];
-            Common.changeLanguage("zh-CN", this);
+            Define.SavedModAddr = Microsoft.VisualBasic.CompilerServices.Conversions.ToByte(ToolStripTextBox3.Text);
+                        Common.changeLanguage("zh-CN", this);
             Text = "CHP150  V" + System.Windows.Forms.Application.ProductVersion;
-            SmartGen.Common contr = Define.CurrentContr;
-            System.Windows.Forms.TreeView tree = TreeView1;
-            contr.LoadTree(ref tree);
+                        System.Windows.Forms.TreeView tree = TreeView1;
+            Define.CurrentContr.LoadTree(ref tree);
             TreeView1 = tree;
-            ToolStripTextBox3.Text = Microsoft.VisualBasic.CompilerServices.Conversions.ToString(Define.ModAddr1);
+            ToolStripTextBox3.Text = Microsoft.VisualBasic.CompilerServices.Conversions.ToString(Define.SavedModAddr);
             if (Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(Define.InitValue[1]) == 0 | Microsoft.VisualBasic.CompilerServices.Conversions.ToDouble(Define.InitValue[1]) == 2)
                 IpAddr1.Left = 360;
             else
@@ -610,17 +603,15 @@ namespace HGM9X00
                 简体中文ToolStripMenuItem.Checked = false;
                 繁体中文ToolStripMenuItem.Checked = false;
                 繁体中文ToolStripMenuItem1.Checked = false;
-                Define.InitValue[1] = Microsoft.VisualBasic.CompilerServices.Conversions.ToString(1);
+                Define.InitValue[1] = "1";
                 SmartGen.Common.Language = SmartGen.Common._Language.English;
-                Define.ModAddr1 = Microsoft.VisualBasic.CompilerServices.Conversions.ToByte(ToolStripTextBox3.Text);
-                var display_model = Define.InitValue[0];
-                Common.changeLanguage("en-US", this);
+                Define.SavedModAddr = Microsoft.VisualBasic.CompilerServices.Conversions.ToByte(ToolStripTextBox3.Text);
+                                Common.changeLanguage("en-US", this);
                 Text = "CHP150  V" + System.Windows.Forms.Application.ProductVersion;
-                SmartGen.Common contr = Define.CurrentContr;
-                System.Windows.Forms.TreeView tree = TreeView1;
-                contr.LoadTree(ref tree);
+                                System.Windows.Forms.TreeView tree = TreeView1;
+                Define.CurrentContr.LoadTree(ref tree);
                 TreeView1 = tree;
-                ToolStripTextBox3.Text = Microsoft.VisualBasic.CompilerServices.Conversions.ToString(Define.ModAddr1);
+                ToolStripTextBox3.Text = Microsoft.VisualBasic.CompilerServices.Conversions.ToString(Define.SavedModAddr);
             }
             catch (System.Exception ex)
             {

@@ -5,7 +5,7 @@ namespace HGM9X00.My
     {
         internal static class Forms
         {
-            /// <summary>The PLC ladder page's instance; this part has no PLC page, so it stays null.</summary>
+            /// <summary>The PLC ladder page's instance; this program has no PLC page, so it stays null.</summary>
             public static System.Windows.Forms.Form m_Frm_PLC;
         }
     }

@@ -1,6 +1,6 @@
 namespace HGM9X00
 {
-    /// <summary>The main window's own members that FrmMain.cs calls, and the handlers that join it to the model.</summary>
+    /// <summary>The main window's helpers that FrmMain.cs calls (link check, model name in the status bar, building the controller), and its tree, MDI area, IP box, traditional Chinese and file menu handlers.</summary>
     public partial class FrmMain
     {
         /// <summary>The tree node last opened by the calibration keys: child ChildIndex of top node PNodeIndex.</summary>
@@ -58,13 +58,13 @@ namespace HGM9X00
             繁体中文ToolStripMenuItem1.Checked = true;
             Define.InitValue[1] = "2";
             SmartGen.Common.Language = SmartGen.Common._Language.Trad_Chinese;
-            Define.ModAddr1 = Microsoft.VisualBasic.CompilerServices.Conversions.ToByte(ToolStripTextBox3.Text);
+            Define.SavedModAddr = Microsoft.VisualBasic.CompilerServices.Conversions.ToByte(ToolStripTextBox3.Text);
             Common.changeLanguage("zh-TW", this);
             Text = "CHP150  V" + System.Windows.Forms.Application.ProductVersion;
             System.Windows.Forms.TreeView tree = TreeView1;
             Define.CurrentContr.LoadTree(ref tree);
             TreeView1 = tree;
-            ToolStripTextBox3.Text = Microsoft.VisualBasic.CompilerServices.Conversions.ToString(Define.ModAddr1);
+            ToolStripTextBox3.Text = Microsoft.VisualBasic.CompilerServices.Conversions.ToString(Define.SavedModAddr);
             IpAddr1.Left = 360;
         }
 
