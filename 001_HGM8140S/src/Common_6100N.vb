@@ -58,7 +58,7 @@ Public Module Common_6100N
     End Sub
 
     ' ---- The link ----
-    ' Register layout of the records (see also stubs/Controller/Controller.txt):
+    ' Register layout of the records:
     '   EventAddr, MoreEventAddr: word 0 the number of records, word 1 the newest record, then 99
     '   records of four words: event code (flag number group × 8 + bit in JianKong order),
     '   (year - 2000) × 256 + month, day × 256 + hour, minute × 256 + second.

@@ -173,16 +173,16 @@ Public Class Frm_ReadLog
     ''' OverflowException.
     ''' </summary>
     Private Sub LoadCurve(ByRef Series As TeeChart.ISeries, ByVal index As Integer)
-        Dim Values() As Short
-        Dim DateTime() As Double
-        ReDim Values(0 To DisplayData.GetLength(1) - 1)
-        ReDim DateTime(0 To DisplayData.GetLength(1) - 1)
+        Dim x() As Short
+        Dim y() As Double
+        ReDim x(0 To DisplayData.GetLength(1) - 1)
+        ReDim y(0 To DisplayData.GetLength(1) - 1)
         Series.Clear()
         For i As Integer = 0 To DisplayData.GetLength(1) - 1
-            Values(i) = CType(i, Short)
-            DateTime(i) = DisplayData(index, i)
+            x(i) = CType(i, Short)
+            y(i) = DisplayData(index, i)
         Next
-        Series.AddArray(Values.Length, DateTime, Values)
+        Series.AddArray(x.Length, y, x)
         ' While Load restores the saved slots, a later slot is not loaded yet, so Load sets the
         ' range itself once they all are.
         If FrmLoad Then SetTChart_MaxMin()

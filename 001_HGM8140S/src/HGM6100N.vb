@@ -326,7 +326,6 @@ Public Class HGM6100N
     ''' </summary>
     Public Overrides Function SaveFile(ByVal FileName As String) As Boolean ' 保存配置文件
 
-        Dim p As Integer = 0
         Dim IfDo As Boolean = False
 
         ' Names shorter than 5 characters, or not ending in .hgm in any letter case, write nothing
@@ -340,11 +339,11 @@ Public Class HGM6100N
         fr.Enabled = False
         fr.Enabled = True
 
-        Dim set_ As New XmlWriterSettings
-        set_.Indent = True
+        Dim settings As New XmlWriterSettings
+        settings.Indent = True
 
 
-        Using writer As XmlWriter = XmlWriter.Create(FileName, set_)
+        Using writer As XmlWriter = XmlWriter.Create(FileName, settings)
 
             writer.WriteStartElement("Controller")
 
@@ -429,7 +428,7 @@ Nextp1:
     Public Overrides Function LoadFile(ByVal FileName As String) As Boolean     '   配置文件  加载参数到软件STR变量
 
         Dim IfDo As Boolean = False
-        Dim Xmlfile As New Xml.XmlDocument
+        Dim XMLfile As New Xml.XmlDocument
 
 
         Try
@@ -437,12 +436,12 @@ Nextp1:
 
             XMLfile.Load(FileName)
 
-            Dim oRoot As Xml.XmlNode
+            Dim passwordNode As Xml.XmlNode
 
-            oRoot = XMLfile.SelectSingleNode("//IFWriteContrPassword") '加载
-            ' A missing element makes oRoot Nothing and throws before any setting is changed, so
+            passwordNode = XMLfile.SelectSingleNode("//IFWriteContrPassword") '加载
+            ' A missing element makes passwordNode Nothing and throws before any setting is changed, so
             ' LoadFile returns False with the current values kept. Only the value 1 gives True.
-            IFWriteContrPassword = IIf(Val(oRoot.InnerText) = 1, True, False)
+            IFWriteContrPassword = Val(passwordNode.InnerText) = 1
 
             LoadBigConfig(BigConfig_1000, XMLfile)
             LoadBigConfig(BigConfig_1106, XMLfile)
@@ -456,20 +455,20 @@ Nextp1:
             ' Strings are read after the numeric sections. A missing Input or Sensor element
             ' throws here after those sections are already replaced, so LoadFile returns False
             ' with them left changed.
-            Config_String.开关量输入口1显示字符串 = CStr(XMLfile.SelectSingleNode("//Input1").Attributes("Value").Value)
-            Config_String.开关量输入口2显示字符串 = CStr(XMLfile.SelectSingleNode("//Input2").Attributes("Value").Value)
-            Config_String.开关量输入口3显示字符串 = CStr(XMLfile.SelectSingleNode("//Input3").Attributes("Value").Value)
-            Config_String.开关量输入口4显示字符串 = CStr(XMLfile.SelectSingleNode("//Input4").Attributes("Value").Value)
-            Config_String.开关量输入口5显示字符串 = CStr(XMLfile.SelectSingleNode("//Input5").Attributes("Value").Value)
-            Config_String.开关量输入口6显示字符串 = CStr(XMLfile.SelectSingleNode("//Input6").Attributes("Value").Value)
+            Config_String.开关量输入口1显示字符串 = XMLfile.SelectSingleNode("//Input1").Attributes("Value").Value
+            Config_String.开关量输入口2显示字符串 = XMLfile.SelectSingleNode("//Input2").Attributes("Value").Value
+            Config_String.开关量输入口3显示字符串 = XMLfile.SelectSingleNode("//Input3").Attributes("Value").Value
+            Config_String.开关量输入口4显示字符串 = XMLfile.SelectSingleNode("//Input4").Attributes("Value").Value
+            Config_String.开关量输入口5显示字符串 = XMLfile.SelectSingleNode("//Input5").Attributes("Value").Value
+            Config_String.开关量输入口6显示字符串 = XMLfile.SelectSingleNode("//Input6").Attributes("Value").Value
 
-            Config_String.可编程传感器1字符串 = CStr(XMLfile.SelectSingleNode("//Sensor1").Attributes("Value").Value)
-            Config_String.可编程传感器2字符串 = CStr(XMLfile.SelectSingleNode("//Sensor2").Attributes("Value").Value)
-            Config_String.可编程传感器3字符串 = CStr(XMLfile.SelectSingleNode("//Sensor3").Attributes("Value").Value)
-            Config_String.可编程传感器4字符串 = CStr(XMLfile.SelectSingleNode("//Sensor4").Attributes("Value").Value)
-            Config_String.可编程传感器5字符串 = CStr(XMLfile.SelectSingleNode("//Sensor5").Attributes("Value").Value)
-            Config_String.可编程传感器6字符串 = CStr(XMLfile.SelectSingleNode("//Sensor6").Attributes("Value").Value)
-            Config_String.可编程传感器7字符串 = CStr(XMLfile.SelectSingleNode("//Sensor7").Attributes("Value").Value)
+            Config_String.可编程传感器1字符串 = XMLfile.SelectSingleNode("//Sensor1").Attributes("Value").Value
+            Config_String.可编程传感器2字符串 = XMLfile.SelectSingleNode("//Sensor2").Attributes("Value").Value
+            Config_String.可编程传感器3字符串 = XMLfile.SelectSingleNode("//Sensor3").Attributes("Value").Value
+            Config_String.可编程传感器4字符串 = XMLfile.SelectSingleNode("//Sensor4").Attributes("Value").Value
+            Config_String.可编程传感器5字符串 = XMLfile.SelectSingleNode("//Sensor5").Attributes("Value").Value
+            Config_String.可编程传感器6字符串 = XMLfile.SelectSingleNode("//Sensor6").Attributes("Value").Value
+            Config_String.可编程传感器7字符串 = XMLfile.SelectSingleNode("//Sensor7").Attributes("Value").Value
 
             ReadValueFlag = True
             fr.Enabled = False

@@ -844,9 +844,7 @@ Module Initvalue_6100N
         BigConfig_1106 = New BigConfig(InitValue_Config_1106, Addr_Config_1106, InitValue_Config_1106.Length, "Config_1106")
         BigConfig_2000 = New BigConfig(InitValue_Config_2000, Addr_Config_2000, InitValue_Config_2000.Length, "Config_2000")
         BigConfig_Display_2200 = New BigConfig(InitValue_Config_Display_2200, Addr_Config_Display_2200, InitValue_Config_Display_2200.Length, "Config_Display_2200")
-        ' The address is given as the literal 2500UI instead of an Addr_ constant, so it does not
-        ' follow a change to the constants the other wrappers use.
-        BigConfig_IP_2500 = New BigConfig(InitValue_Config_IP_2500, 2500UI, InitValue_Config_IP_2500.Length, "Config_IP_2500")
+        BigConfig_IP_2500 = New BigConfig(InitValue_Config_IP_2500, Addr_Config_IP_2500, InitValue_Config_IP_2500.Length, "Config_IP_2500")
         BigConfig_UserInput_2600 = New BigConfig(InitValue_Config_UserInput_2600, Addr_Config_UserInput_2600, InitValue_Config_UserInput_2600.Length, "Config_UserInput_2600")
         BigConfig_UserOutput_2650 = New BigConfig(InitValue_Config_UserOutput_2700, Addr_Config_UserOutput_2650, InitValue_Config_UserOutput_2700.Length, "Config_UserOutput_2700")
         BigConfig_SensorAlarm_2800 = New BigConfig(InitValue_Config_SensorAlarm_2800, Addr_Config_SensorAlarm_2800, InitValue_Config_SensorAlarm_2800.Length, "Config_SensorAlarm_2800")

@@ -15,7 +15,7 @@ Public Module Mod_ReadLog_6100N
             For k As Integer = 0 To 5
                 tw = tw.Replace("发电频转压传"(k), "發電頻轉壓傳"(k))
             Next
-            Dim e As String = If(i < 13, {"Gen UA", "Gen UB", "Gen UC", "Gen UAB", "Gen UBC", "Gen UCA", "Gen Freq.", "Current A", "Current B", "Current C", "Speed", "Battery Volt.", "Active Power"}(i), "Sensor " & (i - 12))
+            Dim e As String = If(i < enum_MoreEventRecord_Small.传感器1, {"Gen UA", "Gen UB", "Gen UC", "Gen UAB", "Gen UBC", "Gen UCA", "Gen Freq.", "Current A", "Current B", "Current C", "Speed", "Battery Volt.", "Active Power"}(i), "Sensor " & (i - enum_MoreEventRecord_Small.传感器1 + 1))
             names(i) = Lang(c, tw, e)
         Next
         Return names

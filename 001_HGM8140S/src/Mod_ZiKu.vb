@@ -129,7 +129,7 @@ Module Mod_ZiKu
                     Else
                         ' A non-ASCII character is stored as &H8000 plus its zero-based position
                         ' in StrWord & OtherWord. For example, the third character becomes "8002".
-                        B &= Right("00" & Hex(CLng("&H8000") + Position - 1), 4)
+                        B &= Right("00" & Hex(&H8000L + Position - 1), 4)
                     End If
                 Else
                     If Len(B) > 38 Then Exit For

@@ -61,7 +61,7 @@ Module WorkMain_6100N
 
             Case 2
 
-                If ReadWriteData(ModAddr, 1, 0, 176, 0, -1) = False Then '读取所有线圈的状态 0014h-0017h 读取三组温度,
+                If ReadWriteData(ModAddr, 1, Addr_JianKong, 176, 0, -1) = False Then '读取所有线圈的状态 0014h-0017h 读取三组温度,
                     ' A failed read sends the cycle back to Case 1, which drops every pending
                     ' command instead of retrying it.
                     WorkNum = 0
@@ -84,13 +84,13 @@ Module WorkMain_6100N
                     ' When ReadMonitorData is False, WorkNum stays 2, so the following calls
                     ' go through Case 3 to Case 12 and Case Else before the next poll.
                     If ComCmd.ReadMonitorData Then
-                        If ReadWriteData(ModAddr, 3, 0, 152, 0, -1) = False Then '读所有实时数据
+                        If ReadWriteData(ModAddr, 3, Addr_Monitor, Monitor.总数, 0, -1) = False Then '读所有实时数据
                             WorkNum = 0
                             Exit Sub
                         Else
                             ' The readings are copied out because the later reads in this step
                             ' fill InData again.
-                            For k = 0 To 151
+                            For k = 0 To Monitor.总数 - 1
                                 RealTimeData(k) = InData(k)
                             Next
                             ' The configuration blocks are read again only once every seven
@@ -123,11 +123,11 @@ Module WorkMain_6100N
                             End If
                             '*************************************读取校准电压值DA2****************************************************************
                             If ComCmd.ReadJZData Then
-                                If ReadWriteData(ModAddr, 3, Addr_Adjust_1081, 25, 0, -1) = False Then '读选择的校准DA值
+                                If ReadWriteData(ModAddr, 3, Addr_Adjust_1081, Adjust.总数, 0, -1) = False Then '读选择的校准DA值
                                     WorkNum = 0
                                     Exit Sub
                                 Else
-                                    For k = 0 To 24
+                                    For k = 0 To Adjust.总数 - 1
                                         JZSJData(k) = InData(k)
                                     Next
                                 End If
@@ -194,8 +194,8 @@ Module WorkMain_6100N
                     ' The second argument rises with each block toward the 100 set once the
                     ' last block is read.
                     If ReadConfig(BigConfig_1000, 20) = False Then
-                        ' Both outcomes put entry 73 back to its initial value, so the value
-                        ' just read from the module does not stay in entry 73.
+                        ' Both outcomes put the 口令 entry back to its initial value, so the value
+                        ' just read from the module does not stay in it.
                         RestoreInitPassword()
                     Else
                         RestoreInitPassword()
@@ -456,7 +456,7 @@ Module WorkMain_6100N
                     If ComStyle = _ComType.TCPIP Then Exit Sub
                     ' InData(0) of this read gives the character count, and that many
                     ' registers are then read from &H7534.
-                    If ReadWriteData(ModAddr, 3, &H7530S, 4, 0, -1) = False Then '读字库中字符的数量
+                    If ReadWriteData(ModAddr, 3, UnicodeAddr_Read, 4, 0, -1) = False Then '读字库中字符的数量
                         WorkNum = 0
                         Exit Sub
                     Else
@@ -471,10 +471,10 @@ Module WorkMain_6100N
                         ' The first 256 characters go to StrWord and the rest to OtherWord.
                         ' For example, a count of 300 gives 256 characters and 44 characters.
                         ' With a count of 256 or less, OtherWord stays empty.
-                        For k = 0 To 255
+                        For k = 0 To ConstHZ_Num - 1
                             StrWord = StrWord & ChrW(InData(k))
                         Next
-                        For k = 256 To ZK_Num_HZ - 1
+                        For k = ConstHZ_Num To ZK_Num_HZ - 1
                             OtherWord = OtherWord & ChrW(InData(k))
                         Next
 
@@ -494,12 +494,12 @@ Module WorkMain_6100N
     End Sub
 
     ''' <summary>
-    ''' Clears IFWriteContrPassword and puts entry 73 of BigConfig_1000 back to its initial
+    ''' Clears IFWriteContrPassword and puts the 口令 entry of BigConfig_1000 back to its initial
     ''' value.
     ''' </summary>
     Sub RestoreInitPassword()
         IFWriteContrPassword = False
-        BigConfig_1000.ConfigList(73).IndataValue = BigConfig_1000.ConfigList(73).InitValue '远程控制密码
+        BigConfig_1000.ConfigList(Config_1000.口令).IndataValue = BigConfig_1000.ConfigList(Config_1000.口令).InitValue '远程控制密码
     End Sub
 
     ''' <summary>
@@ -518,7 +518,7 @@ Module WorkMain_6100N
         If exceptionFlag And debugException Then
             Try
                 If (FileLen(strLogPath) > 512 * 1024) Then
-                    FileCopy(strLogPath, strLogPath & Format(Now, "yyyyMMddHHmmss").ToString() & ".txt")
+                    FileCopy(strLogPath, strLogPath & Format(Now, "yyyyMMddHHmmss") & ".txt")
                     File.Create(strLogPath).Close() '清空
                 End If
 
@@ -528,7 +528,7 @@ Module WorkMain_6100N
                 ' created here.
                 If File.Exists(strDebugLogPath) Then
                     If (FileLen(strDebugLogPath) > 512 * 1024) Then
-                        FileCopy(strDebugLogPath, strDebugLogPath & Format(Now, "yyyyMMddHHmmss").ToString() & ".txt")
+                        FileCopy(strDebugLogPath, strDebugLogPath & Format(Now, "yyyyMMddHHmmss") & ".txt")
                         File.Create(strDebugLogPath).Close() '清空
                     End If
                     File.AppendAllText(strDebugLogPath, msg & vbCrLf)
@@ -544,7 +544,7 @@ Module WorkMain_6100N
             Try
                 If File.Exists(strDebugLogPath) Then
                     If (FileLen(strDebugLogPath) > 512 * 1024) Then
-                        FileCopy(strDebugLogPath, strDebugLogPath & Format(Now, "yyyyMMddHHmmss").ToString() & ".txt")
+                        FileCopy(strDebugLogPath, strDebugLogPath & Format(Now, "yyyyMMddHHmmss") & ".txt")
                         File.Create(strDebugLogPath).Close() '清空
                     End If
                     File.AppendAllText(strDebugLogPath, msg & vbCrLf)
