@@ -12,21 +12,21 @@ Public Class Frm_ReadLog
 
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         Dim openFile As New OpenFileDialog
-        Dim ArrByte() As Byte, sw As FileStream, i As Integer
+        Dim ArrByte() As Byte, logStream As FileStream, i As Integer
         openFile.Filter = "DAT files (*.DAT)|*.DAT|All files (*.*)|*.*"
         openFile.RestoreDirectory = True
 
         If openFile.ShowDialog = DialogResult.OK Then
             FileName = openFile.FileName
             ToolStripLabel1.Text = FileName
-            sw = New FileStream(FileName, FileMode.Open, FileAccess.Read)
-            ReDim ArrByte(sw.Length - 1)
+            logStream = New FileStream(FileName, FileMode.Open, FileAccess.Read)
+            ReDim ArrByte(logStream.Length - 1)
             Initlbl()
-            sw.Read(ArrByte, 0, ArrByte.Length)
-            sw.Seek(0, SeekOrigin.Begin)
+            logStream.Read(ArrByte, 0, ArrByte.Length)
+            logStream.Seek(0, SeekOrigin.Begin)
             ' The stream is closed as soon as its bytes are read, so nothing below can leave the
             ' file locked.
-            If sw IsNot Nothing Then sw.Close()
+            If logStream IsNot Nothing Then logStream.Close()
 
             ' Each record is 570 bytes: 285 little-endian 16-bit words (200 + 85). Only whole
             ' records become rows, so a 1200-byte file gives 2 rows and the trim below drops its
@@ -356,16 +356,16 @@ Public Class Frm_ReadLog
     End Sub
 
     Private Sub LoadValue(ByVal index As Integer)
-        Dim YY As String
+        Dim timeText As String
         ' The year is "20" followed by the last two digits of word 225, so 23 and 123 both show as
         ' 2023. Word 228 is not shown.
-        YY = "20" + Strings.Right(Format(DisplayData(index, 225), "00"), 2)
-        YY = YY + "-" + Strings.Right(Format(DisplayData(index, 226), "00"), 2)
-        YY = YY + "-" + Format(DisplayData(index, 227), "00")
-        YY = YY + " " + Format(DisplayData(index, 229), "00")
-        YY = YY + ":" + Format(DisplayData(index, 230), "00")
-        YY = YY + ":" + Format(DisplayData(index, 231), "00")
-        lblTime.Text = YY
+        timeText = "20" + Strings.Right(Format(DisplayData(index, 225), "00"), 2)
+        timeText = timeText + "-" + Strings.Right(Format(DisplayData(index, 226), "00"), 2)
+        timeText = timeText + "-" + Format(DisplayData(index, 227), "00")
+        timeText = timeText + " " + Format(DisplayData(index, 229), "00")
+        timeText = timeText + ":" + Format(DisplayData(index, 230), "00")
+        timeText = timeText + ":" + Format(DisplayData(index, 231), "00")
+        lblTime.Text = timeText
         ' Words are shown as stored, without scaling.
         lbl_sd_UAB.Text = DisplayData(index, 55) & " V"
         lbl_sd_UBC.Text = DisplayData(index, 56) & " V"
@@ -523,7 +523,7 @@ Public Class Frm_ReadLog
     Private Sub switchLanguage()
         ' The file path shown here is saved and restored at the end so it survives the language
         ' change.
-        Dim str As String = ToolStripLabel1.Text
+        Dim shownFile As String = ToolStripLabel1.Text
         简体中文ToolStripMenuItem.Checked = False
         EnglishToolStripMenuItem.Checked = False
         繁体中文ToolStripMenuItem.Checked = False
@@ -561,7 +561,7 @@ Public Class Frm_ReadLog
         End If
         FrmLoad = True
 
-        ToolStripLabel1.Text = str
+        ToolStripLabel1.Text = shownFile
     End Sub
 
     Private Sub AxTChart1_OnAfterDraw(ByVal sender As Object, ByVal e As System.EventArgs) Handles AxTChart1.OnAfterDraw

@@ -21,10 +21,10 @@ Public Class LinkHarness
     Public Sub New(Optional ByVal startController As Boolean = True)
         Model = Fresh()
         If Not startController Then Return
-        Dim l1 As New TcpListener(IPAddress.Loopback, 0), l2 As New TcpListener(IPAddress.Loopback, 0)
-        l1.Start() : l2.Start()
-        Port = CType(l1.LocalEndpoint, IPEndPoint).Port : RtuPort = CType(l2.LocalEndpoint, IPEndPoint).Port
-        l1.Stop() : l2.Stop()
+        Dim tcpProbe As New TcpListener(IPAddress.Loopback, 0), rtuProbe As New TcpListener(IPAddress.Loopback, 0)
+        tcpProbe.Start() : rtuProbe.Start()
+        Port = CType(tcpProbe.LocalEndpoint, IPEndPoint).Port : RtuPort = CType(rtuProbe.LocalEndpoint, IPEndPoint).Port
+        tcpProbe.Stop() : rtuProbe.Stop()
         Dim exe As String = Path.Combine(Path.GetDirectoryName(GetType(LinkHarness).Assembly.Location), "Controller.exe")
         Proc = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & Port & " " & RtuPort) With {
             .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
@@ -137,8 +137,8 @@ Public Class Dialogs
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Modal Then Continue For
             ' Mono's message box draws its text from a private field; an input box shows a label.
-            Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            If text IsNot Nothing Then Shown.Add(CStr(text.GetValue(f)))
+            Dim textField = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If textField IsNot Nothing Then Shown.Add(CStr(textField.GetValue(f)))
             For Each c As Control In f.Controls
                 If TypeOf c Is Label Then Shown.Add(c.Text)
                 If TypeOf c Is TextBox Then c.Text = Answer

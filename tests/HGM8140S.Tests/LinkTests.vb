@@ -4,7 +4,7 @@ Imports System.Net.Sockets
 Imports Cmd = SmartGen.Common
 
 ''' <summary>
-''' The jobs of the link, carried out by the model's cycle against the controller stand-in, and the
+''' What the link does, carried out by the model's cycle against the controller stand-in, and the
 ''' rules of the exchange they rest on. Start values: stubs/Controller/Controller.txt.
 ''' </summary>
 Public Class LinkTests

@@ -136,8 +136,8 @@ namespace HGM9X00.Tests
         /// <summary>A message box's message, or a form's title and labels.</summary>
         public static string TextOf(Form f)
         {
-            var m = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance);
-            return m != null ? (string)m.GetValue(f) : f.Text + " " + string.Join(" ", All(f).OfType<Label>().Select(l => l.Text));
+            var textField = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic | BindingFlags.Instance);
+            return textField != null ? (string)textField.GetValue(f) : f.Text + " " + string.Join(" ", All(f).OfType<Label>().Select(l => l.Text));
         }
 
         /// <summary>Waits for a modal dialog whose text holds text.</summary>

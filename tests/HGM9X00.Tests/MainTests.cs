@@ -8,7 +8,7 @@ using Cfg = HGM8140S.Mod_Enum_6100N.Config_1000;
 
 namespace HGM9X00.Tests
 {
-    /// <summary>The main window's jobs, each through FrmMain's own handlers as its designer wires them.</summary>
+    /// <summary>What the main window does, each through FrmMain's own handlers as its designer wires them.</summary>
     public class MainTests : IClassFixture<App>, IDisposable
     {
         readonly App app;

@@ -3,7 +3,7 @@ Imports System.Xml
 Imports AxTeeChart
 Imports ReadLogForm = ReadLog.Frm_ReadLog
 
-''' <summary>The log viewer's jobs, through Frm_ReadLog as the program opens it (its default instance).</summary>
+''' <summary>What the log viewer does, through Frm_ReadLog as the program opens it (its default instance).</summary>
 Public Class ReadLogTests
     Private ReadOnly Settings As Global.ReadLog.My.MySettings = Global.ReadLog.My.MySettings.Default
     Private ReadOnly TempDir As String = Path.Combine(Path.GetTempPath(), "readlog_tests")
