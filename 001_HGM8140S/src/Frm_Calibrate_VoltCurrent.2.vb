@@ -1,5 +1,4 @@
 Imports SmartGen
-Imports SmartGen.Language
 
 Partial Public Class Frm_Calibrate_VoltCurrent
     Inherits System.Windows.Forms.Form
@@ -60,47 +59,47 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         End If
 
         '***********************************发电机电压*******************************
-        Label11.Text = CStr(RealTimeData(7))
-        Label9.Text = CStr(RealTimeData(8))
-        Label7.Text = CStr(RealTimeData(9))
+        Label11.Text = CStr(RealTimeData(Monitor.发电UA))
+        Label9.Text = CStr(RealTimeData(Monitor.发电UB))
+        Label7.Text = CStr(RealTimeData(Monitor.发电UC))
 
 
         ' NumericUpDown16 is the same first argument for all three voltage phases.
         ' NumericUpDown13, 14 and 17 play that role for the currents, sensors and DC channels.
-        Me.DisplayText(Label11, CDbl(NumericUpDown16.Value), CDbl(NumericUpDown6.Value), CDbl(RealTimeData(7)))
-        Me.DisplayText(Label9, CDbl(NumericUpDown16.Value), CDbl(NumericUpDown5.Value), CDbl(RealTimeData(8)))
-        Me.DisplayText(Label7, CDbl(NumericUpDown16.Value), CDbl(NumericUpDown4.Value), CDbl(RealTimeData(9)))
+        Me.DisplayText(Label11, CDbl(NumericUpDown16.Value), CDbl(NumericUpDown6.Value), CDbl(RealTimeData(Monitor.发电UA)))
+        Me.DisplayText(Label9, CDbl(NumericUpDown16.Value), CDbl(NumericUpDown5.Value), CDbl(RealTimeData(Monitor.发电UB)))
+        Me.DisplayText(Label7, CDbl(NumericUpDown16.Value), CDbl(NumericUpDown4.Value), CDbl(RealTimeData(Monitor.发电UC)))
         ' The calibrate buttons compute from these snapshots, so a click uses the readings and
         ' coefficients from the last tick, not a fresh read.
-        RValue.GenVolt(0) = RealTimeData(7)
-        RValue.GenVolt(1) = RealTimeData(8)
-        RValue.GenVolt(2) = RealTimeData(9)
+        RValue.GenVolt(0) = RealTimeData(Monitor.发电UA)
+        RValue.GenVolt(1) = RealTimeData(Monitor.发电UB)
+        RValue.GenVolt(2) = RealTimeData(Monitor.发电UC)
 
 
         ' The current coefficients are kept alongside the readings because every new coefficient
         ' is scaled from the old one.
-        RXishu.GenVolt(0) = JZSJData(6)
-        RXishu.GenVolt(1) = JZSJData(7)
-        RXishu.GenVolt(2) = JZSJData(8)
+        RXishu.GenVolt(0) = JZSJData(Adjust.UA2系数)
+        RXishu.GenVolt(1) = JZSJData(Adjust.UB2系数)
+        RXishu.GenVolt(2) = JZSJData(Adjust.UC2系数)
 
         '***********************************发电机电流*******************************
-        Label17.Text = Format(RealTimeData(14) / 10, "0.0")
-        Label15.Text = Format(RealTimeData(15) / 10, "0.0")
-        Label13.Text = Format(RealTimeData(16) / 10, "0.0")
+        Label17.Text = Format(RealTimeData(Monitor.A相电流) / 10, "0.0")
+        Label15.Text = Format(RealTimeData(Monitor.B相电流) / 10, "0.0")
+        Label13.Text = Format(RealTimeData(Monitor.C相电流) / 10, "0.0")
 
         ' Current readings are tenths of an amp, so they are divided by 10 before comparison with
         ' the entered amps.
-        Me.DisplayText(Label17, CDbl(NumericUpDown13.Value), CDbl(NumericUpDown9.Value), CDbl(RealTimeData(14) / 10))
-        Me.DisplayText(Label15, CDbl(NumericUpDown13.Value), CDbl(NumericUpDown8.Value), CDbl(RealTimeData(15) / 10))
-        Me.DisplayText(Label13, CDbl(NumericUpDown13.Value), CDbl(NumericUpDown7.Value), CDbl(RealTimeData(16) / 10))
+        Me.DisplayText(Label17, CDbl(NumericUpDown13.Value), CDbl(NumericUpDown9.Value), RealTimeData(Monitor.A相电流) / 10)
+        Me.DisplayText(Label15, CDbl(NumericUpDown13.Value), CDbl(NumericUpDown8.Value), RealTimeData(Monitor.B相电流) / 10)
+        Me.DisplayText(Label13, CDbl(NumericUpDown13.Value), CDbl(NumericUpDown7.Value), RealTimeData(Monitor.C相电流) / 10)
 
-        RValue.Current(0) = RealTimeData(14)
-        RValue.Current(1) = RealTimeData(15)
-        RValue.Current(2) = RealTimeData(16)
+        RValue.Current(0) = RealTimeData(Monitor.A相电流)
+        RValue.Current(1) = RealTimeData(Monitor.B相电流)
+        RValue.Current(2) = RealTimeData(Monitor.C相电流)
 
-        RXishu.Current(0) = JZSJData(9)
-        RXishu.Current(1) = JZSJData(10)
-        RXishu.Current(2) = JZSJData(11)
+        RXishu.Current(0) = JZSJData(Adjust.IA系数)
+        RXishu.Current(1) = JZSJData(Adjust.IB系数)
+        RXishu.Current(2) = JZSJData(Adjust.IC系数)
 
         '****************************************传感器多路***********************************************
         For i = 0 To 6
@@ -113,30 +112,30 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             End If
         Next
 
-        RValue.SensorD(0) = RealTimeData(133)
-        RValue.SensorD(1) = RealTimeData(134)
-        RValue.SensorD(2) = RealTimeData(135)
-        RValue.SensorD(3) = RealTimeData(136)
-        RValue.SensorD(4) = RealTimeData(137)
-        RValue.SensorD(5) = RealTimeData(138)
-        RValue.SensorD(6) = RealTimeData(139)
+        RValue.SensorD(0) = RealTimeData(Monitor.可编程1电阻值)
+        RValue.SensorD(1) = RealTimeData(Monitor.可编程2电阻值)
+        RValue.SensorD(2) = RealTimeData(Monitor.可编程3电阻值)
+        RValue.SensorD(3) = RealTimeData(Monitor.可编程4电阻值)
+        RValue.SensorD(4) = RealTimeData(Monitor.可编程5电阻值)
+        RValue.SensorD(5) = RealTimeData(Monitor.可编程6电阻值)
+        RValue.SensorD(6) = RealTimeData(Monitor.可编程7电阻值)
 
-        RXishu.SensorD(0) = JZSJData(0)
-        RXishu.SensorD(1) = JZSJData(1)
-        RXishu.SensorD(2) = JZSJData(2)
-        RXishu.SensorD(3) = JZSJData(3)
-        RXishu.SensorD(4) = JZSJData(4)
-        RXishu.SensorD(5) = JZSJData(5)
-        ' The seventh sensor's coefficient comes from JZSJData(12), not from the run of indices 0
-        ' to 5.
-        RXishu.SensorD(6) = JZSJData(12)
+        RXishu.SensorD(0) = JZSJData(Adjust.传感器1电阻型系数)
+        RXishu.SensorD(1) = JZSJData(Adjust.传感器2电阻型系数)
+        RXishu.SensorD(2) = JZSJData(Adjust.传感器3电阻型系数)
+        RXishu.SensorD(3) = JZSJData(Adjust.传感器4电阻型系数)
+        RXishu.SensorD(4) = JZSJData(Adjust.传感器5电阻型系数)
+        RXishu.SensorD(5) = JZSJData(Adjust.传感器6电阻型系数)
+        ' The seventh sensor's coefficient comes from JZSJData(Adjust.传感器7电阻型系数), offset 12,
+        ' not from the run of offsets 0 to 5.
+        RXishu.SensorD(6) = JZSJData(Adjust.传感器7电阻型系数)
 
 
         ' The two raw values 32767 and 65535 are shown as markers rather than numbers, and
         ' DisplayText is skipped for them. Other values are tenths, so 253 shows as 25.3.
-        If RValue.SensorD(0) = (+32767) Then
+        If RValue.SensorD(0) = 32767 Then
             Label24.Text = "+ + +"
-        ElseIf RValue.SensorD(0) = (65535) Then
+        ElseIf RValue.SensorD(0) = 65535 Then
             Label24.Text = "x x x"
         Else
             Label24.Text = Format(RValue.SensorD(0) / 10, "#0.0")
@@ -145,18 +144,18 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Me.DisplayText(Label24, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(0).Value), CDbl(Label24.Text))
         End If
 
-        If RValue.SensorD(1) = (+32767) Then
+        If RValue.SensorD(1) = 32767 Then
             Label19.Text = "+ + +"
-        ElseIf RValue.SensorD(1) = (65535) Then
+        ElseIf RValue.SensorD(1) = 65535 Then
             Label19.Text = "x x x"
         Else
             Label19.Text = Format(RValue.SensorD(1) / 10, "#0.0")
             Me.DisplayText(Label19, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(1).Value), CDbl(Label19.Text))
         End If
 
-        If RValue.SensorD(2) = (+32767) Then
+        If RValue.SensorD(2) = 32767 Then
             Label21.Text = "+ + +"
-        ElseIf RValue.SensorD(2) = (65535) Then
+        ElseIf RValue.SensorD(2) = 65535 Then
             Label21.Text = "x x x"
         Else
             Label21.Text = Format(RValue.SensorD(2) / 10, "#0.0")
@@ -164,9 +163,9 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         End If
 
 
-        If RValue.SensorD(3) = (+32767) Then
+        If RValue.SensorD(3) = 32767 Then
             Label31.Text = "+ + +"
-        ElseIf RValue.SensorD(3) = (65535) Then
+        ElseIf RValue.SensorD(3) = 65535 Then
             Label31.Text = "x x x"
         Else
             Label31.Text = Format(RValue.SensorD(3) / 10, "#0.0")
@@ -174,27 +173,27 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         End If
 
 
-        If RValue.SensorD(4) = (+32767) Then
+        If RValue.SensorD(4) = 32767 Then
             Label33.Text = "+ + +"
-        ElseIf RValue.SensorD(4) = (65535) Then
+        ElseIf RValue.SensorD(4) = 65535 Then
             Label33.Text = "x x x"
         Else
             Label33.Text = Format(RValue.SensorD(4) / 10, "#0.0")
             Me.DisplayText(Label33, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(4).Value), CDbl(Label33.Text))
         End If
 
-        If RValue.SensorD(5) = (+32767) Then
+        If RValue.SensorD(5) = 32767 Then
             Label35.Text = "+ + +"
-        ElseIf RValue.SensorD(5) = (65535) Then
+        ElseIf RValue.SensorD(5) = 65535 Then
             Label35.Text = "x x x"
         Else
             Label35.Text = Format(RValue.SensorD(5) / 10, "#0.0")
             Me.DisplayText(Label35, CDbl(NumericUpDown14.Value), CDbl(NumericUpDownArr(5).Value), CDbl(Label35.Text))
         End If
 
-        If RValue.SensorD(6) = (+32767) Then
+        If RValue.SensorD(6) = 32767 Then
             Label39.Text = "+ + +"
-        ElseIf RValue.SensorD(6) = (65535) Then
+        ElseIf RValue.SensorD(6) = 65535 Then
             Label39.Text = "x x x"
         Else
             Label39.Text = Format(RValue.SensorD(6) / 10, "#0.0")
@@ -202,17 +201,17 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         End If
         '****************************************传感器多路***********************************************
         '****************************************励磁电流***********************************************
-        Label27.Text = CStr(RealTimeData(110))
-        ' The raw coefficient JZSJData(19) is shown unscaled, next to the raw reading
-        ' RealTimeData(110).
-        Label28.Text = CStr(JZSJData(19))
+        Label27.Text = CStr(RealTimeData(Monitor.传感器公共端))
+        ' The raw coefficient JZSJData(Adjust.传感器公共端) is shown unscaled, next to the raw
+        ' reading RealTimeData(Monitor.传感器公共端).
+        Label28.Text = CStr(JZSJData(Adjust.传感器公共端))
 
-        RValue.DCVolt(0) = RealTimeData(24)
-        RValue.DCVolt(1) = RealTimeData(25)
+        RValue.DCVolt(0) = RealTimeData(Monitor.电池电压)
+        RValue.DCVolt(1) = RealTimeData(Monitor.D正电压)
 
 
-        RXishu.DCVolt(0) = JZSJData(15)
-        RXishu.DCVolt(1) = JZSJData(16)
+        RXishu.DCVolt(0) = JZSJData(Adjust.电池电压系数)
+        RXishu.DCVolt(1) = JZSJData(Adjust.D正电压系数)
 
 
         Label29.Text = SharedFun.GetMonitorValue(RValue.DCVolt(0), 1)
@@ -279,9 +278,9 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         End Try
 
         ' The queue flag is set only after the buffer is filled and range-checked, so a rejected
-        ' value or an exception above never queues anything. The offset 6 matches JZSJData(6),
-        ' where this phase's coefficient is read back.
-        ComCmd.WriteJZData = 6 + Addr_Adjust_1081
+        ' value or an exception above never queues anything. The offset Adjust.UA2系数 matches
+        ' JZSJData(Adjust.UA2系数), where this phase's coefficient is read back.
+        ComCmd.WriteJZData = Adjust.UA2系数 + Addr_Adjust_1081
 
     End Sub
 #End Region
@@ -299,7 +298,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         Catch ex As Exception
             Exit Sub
         End Try
-        ComCmd.WriteJZData = 7 + Addr_Adjust_1081
+        ComCmd.WriteJZData = Adjust.UB2系数 + Addr_Adjust_1081
     End Sub
 #End Region
 
@@ -317,7 +316,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         Catch ex As Exception
             Exit Sub
         End Try
-        ComCmd.WriteJZData = 8 + Addr_Adjust_1081
+        ComCmd.WriteJZData = Adjust.UC2系数 + Addr_Adjust_1081
     End Sub
 #End Region
 
@@ -331,7 +330,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         JZDataBuf(1) = 1000
         JZDataBuf(2) = 1000
 
-        ComCmd.WriteJZData = 6 + Addr_Adjust_1081
+        ComCmd.WriteJZData = Adjust.UA2系数 + Addr_Adjust_1081
 
         ErrorProvider1.Clear()
     End Sub
@@ -342,8 +341,8 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         If ComCmd.WriteJZData > 0 Then Exit Sub
         Try
             ReDim JZDataBuf(2)
-            ' The three coefficients sit in phase order, matching JZSJData(6) to (8), since the
-            ' single write starts at offset 6.
+            ' The three coefficients sit in phase order, matching JZSJData(Adjust.UA2系数) to
+            ' (Adjust.UC2系数), since the single write starts at offset Adjust.UA2系数.
             JZDataBuf(0) = CLng((NumericUpDown6.Value * CDec(RXishu.GenVolt(0))) / CDec(Math.Abs(RValue.GenVolt(0) - 1) + 1))
             JZDataBuf(1) = CLng((NumericUpDown5.Value * CDec(RXishu.GenVolt(1))) / CDec(Math.Abs(RValue.GenVolt(1) - 1) + 1))
             JZDataBuf(2) = CLng((NumericUpDown4.Value * CDec(RXishu.GenVolt(2))) / CDec(Math.Abs(RValue.GenVolt(2) - 1) + 1))
@@ -368,7 +367,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                     Me.ErrorProvider1.SetError(NumericUpDownArray(i), Info(ParaSet_6100N.info_Text.误差太大_不能写入))
                 End If
             Next
-            ComCmd.WriteJZData = 6 + Addr_Adjust_1081
+            ComCmd.WriteJZData = Adjust.UA2系数 + Addr_Adjust_1081
 
         Catch ex As Exception
             Exit Sub
@@ -393,7 +392,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         Catch ex As Exception
             Exit Sub
         End Try
-        ComCmd.WriteJZData = 9 + Addr_Adjust_1081
+        ComCmd.WriteJZData = Adjust.IA系数 + Addr_Adjust_1081
 
     End Sub
 #End Region
@@ -415,7 +414,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Exit Sub
         End Try
 
-        ComCmd.WriteJZData = 10 + Addr_Adjust_1081
+        ComCmd.WriteJZData = Adjust.IB系数 + Addr_Adjust_1081
     End Sub
 #End Region
 
@@ -433,7 +432,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         Catch ex As Exception
             Exit Sub
         End Try
-        ComCmd.WriteJZData = 11 + Addr_Adjust_1081
+        ComCmd.WriteJZData = Adjust.IC系数 + Addr_Adjust_1081
 
 
     End Sub
@@ -447,7 +446,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         JZDataBuf(1) = 1000
         JZDataBuf(2) = 1000
 
-        ComCmd.WriteJZData = 9 + Addr_Adjust_1081
+        ComCmd.WriteJZData = Adjust.IA系数 + Addr_Adjust_1081
 
         ErrorProvider1.Clear()
     End Sub
@@ -480,7 +479,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                 End If
             Next
 
-            ComCmd.WriteJZData = 9 + Addr_Adjust_1081
+            ComCmd.WriteJZData = Adjust.IA系数 + Addr_Adjust_1081
 
         Catch ex As Exception
             Exit Sub
@@ -504,7 +503,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         Catch ex As Exception
             Exit Sub
         End Try
-        ComCmd.WriteJZData = 15 + Addr_Adjust_1081
+        ComCmd.WriteJZData = Adjust.电池电压系数 + Addr_Adjust_1081
     End Sub
 #End Region
 
@@ -523,7 +522,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         Catch ex As Exception
             Exit Sub
         End Try
-        ComCmd.WriteJZData = 16 + Addr_Adjust_1081
+        ComCmd.WriteJZData = Adjust.D正电压系数 + Addr_Adjust_1081
 
     End Sub
 #End Region
@@ -536,7 +535,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         JZDataBuf(0) = 1000
         JZDataBuf(1) = 1000
 
-        ComCmd.WriteJZData = 15 + Addr_Adjust_1081
+        ComCmd.WriteJZData = Adjust.电池电压系数 + Addr_Adjust_1081
 
         ErrorProvider1.Clear()
     End Sub

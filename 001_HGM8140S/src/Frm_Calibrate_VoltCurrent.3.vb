@@ -19,7 +19,6 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             ' 1000, RValue 276 gives 27.6 * 10 * 1000 / 276 = 1000.
             Define_6100N.JZDataBuf(0) = Convert.ToInt64((NumericUpDown15.Value * 10 * RXishu.DCVolt(0)) / (Math.Abs(RValue.DCVolt(0) - 1) + 1))
             Define_6100N.JZDataBuf(1) = Convert.ToInt64((NumericUpDown19.Value * 10 * RXishu.DCVolt(1)) / (Math.Abs(RValue.DCVolt(1) - 1) + 1))
-            Dim voltNudArr As NumericUpDown() = New NumericUpDown() {Me.NumericUpDown15, Me.NumericUpDown19, Me.NumericUpDown21}
             ' Icons from an earlier press are removed first, so only the entries that fail now are
             ' flagged.
             Me.ErrorProvider1.Clear()
@@ -37,7 +36,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                 Me.ErrorProvider1.SetError(Me.NumericUpDown19, Info(info_Text.误差太大_不能写入))
             End If
             ' This is reached only if nothing above threw, so an exception leaves nothing queued.
-            Common.ComCmd.WriteJZData = 15 + Addr_Adjust_1081
+            Common.ComCmd.WriteJZData = Adjust.电池电压系数 + Addr_Adjust_1081
         Catch ex As Exception
         End Try
     End Sub
@@ -58,7 +57,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Else
                 Define_6100N.JZDataBuf(0) = 10
             End If
-            Common.ComCmd.WriteJZData = 18 + Addr_Adjust_1081
+            Common.ComCmd.WriteJZData = Adjust.控制器型号 + Addr_Adjust_1081
         Catch ex As Exception
         End Try
     End Sub
@@ -66,33 +65,33 @@ Partial Public Class Frm_Calibrate_VoltCurrent
     ''' <summary>
     ''' 初始化用户调校值
     ''' </summary>
-    Private Sub SetFlexInitValue(ByRef num As Integer, ByRef Nud As NumericUpDown)
-        ' Each sensor owns a block of 19 ConfigList entries. Entry num * 19 is tested here and
-        ' entry num * 19 + 1 below, matching offsets 0, 19, 38 and 57 in the handlers.
-        Select Case BigConfig_SensorAlarm_2800.ConfigList(0 + num * 19).ModValue
+    Private Sub SetFlexInitValue(ByRef sensorIndex As Integer, ByRef Nud As NumericUpDown)
+        ' Each sensor owns a block of 19 ConfigList entries. Entry sensorIndex * 19 is tested here
+        ' and entry sensorIndex * 19 + 1 below, matching offsets 0, 19, 38 and 57 in the handlers.
+        Select Case BigConfig_SensorAlarm_2800.ConfigList(0 + sensorIndex * 19).ModValue
             ' In this group codes 9 and 10 give 12 and 5. In the group below, codes 4 and 5 do the
             ' same. These are the same code pairs that select the ratio form in the sensor
             ' handlers.
             Case 0, 1, 2, 3, 4, 5, 7, 8, 9
-                If BigConfig_SensorAlarm_2800.ConfigList(1 + num * 19).ModValue = 9 Then
+                If BigConfig_SensorAlarm_2800.ConfigList(1 + sensorIndex * 19).ModValue = 9 Then
                     Nud.Value = 12
-                ElseIf BigConfig_SensorAlarm_2800.ConfigList(1 + num * 19).ModValue = 10 Then
+                ElseIf BigConfig_SensorAlarm_2800.ConfigList(1 + sensorIndex * 19).ModValue = 10 Then
                     Nud.Value = 5
                 Else
                     Nud.Value = 300
                 End If
             Case 6, 10, 11
-                If BigConfig_SensorAlarm_2800.ConfigList(1 + num * 19).ModValue = 4 Then
+                If BigConfig_SensorAlarm_2800.ConfigList(1 + sensorIndex * 19).ModValue = 4 Then
                     Nud.Value = 12
-                ElseIf BigConfig_SensorAlarm_2800.ConfigList(1 + num * 19).ModValue = 5 Then
+                ElseIf BigConfig_SensorAlarm_2800.ConfigList(1 + sensorIndex * 19).ModValue = 5 Then
                     Nud.Value = 5
                 Else
                     Nud.Value = 300
                 End If
         End Select
         ' A type code in neither list leaves Nud unchanged, and that value is stored.
-        ' SensorDefault must already hold at least num + 1 elements.
-        SensorDefault(num) = Nud.Value
+        ' SensorDefault must already hold at least sensorIndex + 1 elements.
+        SensorDefault(sensorIndex) = Nud.Value
     End Sub
 
     Private Sub DisplayText(ByRef txt As Label, ByVal Range As Double, ByVal BZvalue As Double, ByVal XSvalue As Double)
@@ -191,14 +190,13 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         If Common.ComCmd.WriteJZData > 0 Then Exit Sub
 
         ' DefaultButton2 makes Cancel the default, so pressing Enter does not confirm.
-        Dim bt As MsgBoxResult = MsgBox(Info(info_Text.传感器公共端是否已接地), MsgBoxStyle.Exclamation + MsgBoxStyle.OkCancel + MsgBoxStyle.DefaultButton2, Info(info_Text.警告))
-        If bt = MsgBoxResult.Ok Then
+        If MsgBox(Info(info_Text.传感器公共端是否已接地), MsgBoxStyle.Exclamation + MsgBoxStyle.OkCancel + MsgBoxStyle.DefaultButton2, Info(info_Text.警告)) = MsgBoxResult.Ok Then
             ReDim Define_6100N.JZDataBuf(0)
             ' No entered value is used here; the live reading is queued as is. Only 19000 to 21000
             ' inclusive is accepted.
-            Define_6100N.JZDataBuf(0) = Define_6100N.RealTimeData(110)
+            Define_6100N.JZDataBuf(0) = Define_6100N.RealTimeData(Monitor.传感器公共端)
             If Define_6100N.JZDataBuf(0) < 19000 Or Define_6100N.JZDataBuf(0) > 21000 Then MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示)) : Exit Sub
-            Common.ComCmd.WriteJZData = 19 + Addr_Adjust_1081
+            Common.ComCmd.WriteJZData = Adjust.传感器公共端 + Addr_Adjust_1081
         End If
     End Sub
 
@@ -250,7 +248,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
 
         ' A type code in neither Case list skips both forms. JZDataBuf(0) then keeps the 0 from
         ' ReDim, and it is still queued.
-        Common.ComCmd.WriteJZData = 0 + Addr_Adjust_1081
+        Common.ComCmd.WriteJZData = Adjust.传感器1电阻型系数 + Addr_Adjust_1081
     End Sub
 
     ''' <summary>
@@ -286,7 +284,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Exit Sub
         End Try
 
-        Common.ComCmd.WriteJZData = 1 + Addr_Adjust_1081
+        Common.ComCmd.WriteJZData = Adjust.传感器2电阻型系数 + Addr_Adjust_1081
     End Sub
 
     ''' <summary>
@@ -322,7 +320,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Exit Sub
         End Try
 
-        Common.ComCmd.WriteJZData = 2 + Addr_Adjust_1081
+        Common.ComCmd.WriteJZData = Adjust.传感器3电阻型系数 + Addr_Adjust_1081
     End Sub
 
     ''' <summary>
@@ -358,7 +356,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Exit Sub
         End Try
 
-        Common.ComCmd.WriteJZData = 3 + Addr_Adjust_1081
+        Common.ComCmd.WriteJZData = Adjust.传感器4电阻型系数 + Addr_Adjust_1081
     End Sub
 
 End Class

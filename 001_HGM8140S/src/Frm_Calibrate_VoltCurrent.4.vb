@@ -1,13 +1,8 @@
 Imports SmartGen
-Imports SmartGen.ParaSet_Frm_6100N
-Imports SmartGen.ParaSet_Frm_6100N.Mod_Enum_6100N
-Imports SmartGen.ParaSet_Frm_6100N.Define_6100N
-Imports SmartGen.ParaSet_Frm_6100N.Common_6100N
 Imports SmartGen.UserControl_LanguageSwitch.LanguageHelper
 Imports SmartGen.Common
 Imports SmartGen.Config
 Imports SmartGen.SharedFun
-Imports SmartGen.DataProcess
 Partial Public Class Frm_Calibrate_VoltCurrent
     Inherits System.Windows.Forms.Form
 
@@ -70,9 +65,9 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Exit Sub
         End Try
 
-        ' The flag is set only after the value has passed its range check. The constant added to
-        ' Addr_Adjust_1081 is different for each button.
-        ComCmd.WriteJZData = 4 + Addr_Adjust_1081
+        ' The flag is set only after the value has passed its range check. The Adjust member added
+        ' to Addr_Adjust_1081 is different for each button.
+        ComCmd.WriteJZData = Adjust.传感器5电阻型系数 + Addr_Adjust_1081
     End Sub
 
     ''' <summary>
@@ -117,8 +112,8 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Exit Sub
         End Try
 
-        ' Queues input 5's value at offset 5.
-        ComCmd.WriteJZData = 5 + Addr_Adjust_1081
+        ' Queues input 5's value at offset 5, Adjust.传感器6电阻型系数.
+        ComCmd.WriteJZData = Adjust.传感器6电阻型系数 + Addr_Adjust_1081
     End Sub
 
     ''' <summary>
@@ -163,8 +158,8 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Exit Sub
         End Try
 
-        ' Here the offset is 12, not the input index 6.
-        ComCmd.WriteJZData = 12 + Addr_Adjust_1081
+        ' Here the offset is 12, Adjust.传感器7电阻型系数, not the input index 6.
+        ComCmd.WriteJZData = Adjust.传感器7电阻型系数 + Addr_Adjust_1081
     End Sub
 
 End Class

@@ -46,7 +46,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                         ' entered 50.0 gives 500, and a reading of 480 with offset 5 gives 25. A
                         ' negative entry, or one above 6553.5, makes the UInt16 cast throw, and
                         ' the Catch then ends the handler.
-                        JZDataBuf(0) = Cuint16(CType(CType(Cint16(CType(NumericUpDownArr(0).Value * 10, UInt16)) - Cint16(RValue.SensorD(0)), Int16) + Cint16(RXishu.SensorD(0)), Int16))
+                        JZDataBuf(0) = Cuint16(Cint16(CType(NumericUpDownArr(0).Value * 10, UInt16)) - Cint16(RValue.SensorD(0)) + Cint16(RXishu.SensorD(0)))
                         ' The word is read back as signed so that a negative offset compares as
                         ' negative. The accepted band is -200 to 200.
                         If Cint16(CType(JZDataBuf(0), UInt16)) > 200 Or Cint16(CType(JZDataBuf(0), UInt16)) < -200 Then
@@ -67,7 +67,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                         End If
                     Else
                         ' Same offset formula and -200 to 200 band as the voltage case.
-                        JZDataBuf(0) = Cuint16(CType(CType(Cint16(CType(NumericUpDownArr(0).Value * 10, UInt16)) - Cint16(RValue.SensorD(0)), Int16) + Cint16(RXishu.SensorD(0)), Int16))
+                        JZDataBuf(0) = Cuint16(Cint16(CType(NumericUpDownArr(0).Value * 10, UInt16)) - Cint16(RValue.SensorD(0)) + Cint16(RXishu.SensorD(0)))
                         If Cint16(CType(JZDataBuf(0), UInt16)) > 200 Or Cint16(CType(JZDataBuf(0), UInt16)) < -200 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
                             Return
@@ -86,7 +86,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                             Return
                         End If
                     Else
-                        JZDataBuf(1) = Cuint16(CType(CType(Cint16(CType(NumericUpDownArr(1).Value * 10, UInt16)) - Cint16(RValue.SensorD(1)), Int16) + Cint16(RXishu.SensorD(1)), Int16))
+                        JZDataBuf(1) = Cuint16(Cint16(CType(NumericUpDownArr(1).Value * 10, UInt16)) - Cint16(RValue.SensorD(1)) + Cint16(RXishu.SensorD(1)))
                         If Cint16(CType(JZDataBuf(1), UInt16)) > 200 Or Cint16(CType(JZDataBuf(1), UInt16)) < -200 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
                             Return
@@ -102,7 +102,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                             Return
                         End If
                     Else
-                        JZDataBuf(1) = Cuint16(CType(CType(Cint16(CType(NumericUpDownArr(1).Value * 10, UInt16)) - Cint16(RValue.SensorD(1)), Int16) + Cint16(RXishu.SensorD(1)), Int16))
+                        JZDataBuf(1) = Cuint16(Cint16(CType(NumericUpDownArr(1).Value * 10, UInt16)) - Cint16(RValue.SensorD(1)) + Cint16(RXishu.SensorD(1)))
                         If Cint16(CType(JZDataBuf(1), UInt16)) > 200 Or Cint16(CType(JZDataBuf(1), UInt16)) < -200 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
                             Return
@@ -121,7 +121,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                             Return
                         End If
                     Else
-                        JZDataBuf(2) = Cuint16(CType(CType(Cint16(CType(NumericUpDownArr(2).Value * 10, UInt16)) - Cint16(RValue.SensorD(2)), Int16) + Cint16(RXishu.SensorD(2)), Int16))
+                        JZDataBuf(2) = Cuint16(Cint16(CType(NumericUpDownArr(2).Value * 10, UInt16)) - Cint16(RValue.SensorD(2)) + Cint16(RXishu.SensorD(2)))
                         If Cint16(CType(JZDataBuf(2), UInt16)) > 200 Or Cint16(CType(JZDataBuf(2), UInt16)) < -200 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
                             Return
@@ -136,7 +136,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                             Return
                         End If
                     Else
-                        JZDataBuf(2) = Cuint16(CType(CType(Cint16(CType(NumericUpDownArr(2).Value * 10, UInt16)) - Cint16(RValue.SensorD(2)), Int16) + Cint16(RXishu.SensorD(2)), Int16))
+                        JZDataBuf(2) = Cuint16(Cint16(CType(NumericUpDownArr(2).Value * 10, UInt16)) - Cint16(RValue.SensorD(2)) + Cint16(RXishu.SensorD(2)))
                         If Cint16(CType(JZDataBuf(2), UInt16)) > 200 Or Cint16(CType(JZDataBuf(2), UInt16)) < -200 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
                             Return
@@ -155,7 +155,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                             Return
                         End If
                     Else
-                        JZDataBuf(3) = Cuint16(CType(CType(Cint16(CType(NumericUpDownArr(3).Value * 10, UInt16)) - Cint16(RValue.SensorD(3)), Int16) + Cint16(RXishu.SensorD(3)), Int16))
+                        JZDataBuf(3) = Cuint16(Cint16(CType(NumericUpDownArr(3).Value * 10, UInt16)) - Cint16(RValue.SensorD(3)) + Cint16(RXishu.SensorD(3)))
                         If Cint16(CType(JZDataBuf(3), UInt16)) > 200 Or Cint16(CType(JZDataBuf(3), UInt16)) < -200 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
                             Return
@@ -170,7 +170,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                             Return
                         End If
                     Else
-                        JZDataBuf(3) = Cuint16(CType(CType(Cint16(CType(NumericUpDownArr(3).Value * 10, UInt16)) - Cint16(RValue.SensorD(3)), Int16) + Cint16(RXishu.SensorD(3)), Int16))
+                        JZDataBuf(3) = Cuint16(Cint16(CType(NumericUpDownArr(3).Value * 10, UInt16)) - Cint16(RValue.SensorD(3)) + Cint16(RXishu.SensorD(3)))
                         If Cint16(CType(JZDataBuf(3), UInt16)) > 200 Or Cint16(CType(JZDataBuf(3), UInt16)) < -200 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
                             Return
@@ -189,7 +189,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                             Return
                         End If
                     Else
-                        JZDataBuf(4) = Cuint16(CType(CType(Cint16(CType(NumericUpDownArr(4).Value * 10, UInt16)) - Cint16(RValue.SensorD(4)), Int16) + Cint16(RXishu.SensorD(4)), Int16))
+                        JZDataBuf(4) = Cuint16(Cint16(CType(NumericUpDownArr(4).Value * 10, UInt16)) - Cint16(RValue.SensorD(4)) + Cint16(RXishu.SensorD(4)))
                         If Cint16(CType(JZDataBuf(4), UInt16)) > 200 Or Cint16(CType(JZDataBuf(4), UInt16)) < -200 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
                             Return
@@ -204,7 +204,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                             Return
                         End If
                     Else
-                        JZDataBuf(4) = Cuint16(CType(CType(Cint16(CType(NumericUpDownArr(4).Value * 10, UInt16)) - Cint16(RValue.SensorD(4)), Int16) + Cint16(RXishu.SensorD(4)), Int16))
+                        JZDataBuf(4) = Cuint16(Cint16(CType(NumericUpDownArr(4).Value * 10, UInt16)) - Cint16(RValue.SensorD(4)) + Cint16(RXishu.SensorD(4)))
                         If Cint16(CType(JZDataBuf(4), UInt16)) > 200 Or Cint16(CType(JZDataBuf(4), UInt16)) < -200 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
                             Return
@@ -223,7 +223,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                             Return
                         End If
                     Else
-                        JZDataBuf(5) = Cuint16(CType(CType(Cint16(CType(NumericUpDownArr(5).Value * 10, UInt16)) - Cint16(RValue.SensorD(5)), Int16) + Cint16(RXishu.SensorD(5)), Int16))
+                        JZDataBuf(5) = Cuint16(Cint16(CType(NumericUpDownArr(5).Value * 10, UInt16)) - Cint16(RValue.SensorD(5)) + Cint16(RXishu.SensorD(5)))
                         If Cint16(CType(JZDataBuf(5), UInt16)) > 200 Or Cint16(CType(JZDataBuf(5), UInt16)) < -200 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
                             Return
@@ -238,7 +238,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                             Return
                         End If
                     Else
-                        JZDataBuf(5) = Cuint16(CType(CType(Cint16(CType(NumericUpDownArr(5).Value * 10, UInt16)) - Cint16(RValue.SensorD(5)), Int16) + Cint16(RXishu.SensorD(5)), Int16))
+                        JZDataBuf(5) = Cuint16(Cint16(CType(NumericUpDownArr(5).Value * 10, UInt16)) - Cint16(RValue.SensorD(5)) + Cint16(RXishu.SensorD(5)))
                         If Cint16(CType(JZDataBuf(5), UInt16)) > 200 Or Cint16(CType(JZDataBuf(5), UInt16)) < -200 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
                             Return
@@ -269,7 +269,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                             Return
                         End If
                     Else
-                        JZDataBuf(12) = Cuint16(CType(CType(Cint16(CType(NumericUpDownArr(6).Value * 10, UInt16)) - Cint16(RValue.SensorD(6)), Int16) + Cint16(RXishu.SensorD(6)), Int16))
+                        JZDataBuf(12) = Cuint16(Cint16(CType(NumericUpDownArr(6).Value * 10, UInt16)) - Cint16(RValue.SensorD(6)) + Cint16(RXishu.SensorD(6)))
                         If Cint16(CType(JZDataBuf(12), UInt16)) > 200 Or Cint16(CType(JZDataBuf(12), UInt16)) < -200 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
                             Return
@@ -284,7 +284,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                             Return
                         End If
                     Else
-                        JZDataBuf(12) = Cuint16(CType(CType(Cint16(CType(NumericUpDownArr(6).Value * 10, UInt16)) - Cint16(RValue.SensorD(6)), Int16) + Cint16(RXishu.SensorD(6)), Int16))
+                        JZDataBuf(12) = Cuint16(Cint16(CType(NumericUpDownArr(6).Value * 10, UInt16)) - Cint16(RValue.SensorD(6)) + Cint16(RXishu.SensorD(6)))
                         If Cint16(CType(JZDataBuf(12), UInt16)) > 200 Or Cint16(CType(JZDataBuf(12), UInt16)) < -200 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
                             Return

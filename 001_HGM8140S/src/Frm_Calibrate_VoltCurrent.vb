@@ -1,4 +1,3 @@
-Imports SmartGen.Define_6100N
 Imports SmartGen.Common
 
 Imports System.Drawing.Drawing2D

@@ -51,13 +51,13 @@ Partial Public Class Frm_GenStatus
         ' throughout, with alpha 100 while pressed and 50 while hovered, and it becomes
         ' transparent once the pointer leaves.
         Dim ctrl As PictureBox = CType(sender, PictureBox)
-        ctrl.BackColor = Color.FromArgb(CType(100, Byte), CType(172, Byte), CType(0, Byte), CType(247, Byte))
+        ctrl.BackColor = Color.FromArgb(100, 172, 0, 247)
     End Sub
 
     '事件响应 鼠标进入控件
     Private Sub PictureBox23_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox28.MouseEnter, PictureBox27.MouseEnter, PictureBox26.MouseEnter, PictureBox25.MouseEnter, PictureBox23.MouseEnter, PictureBox12.MouseEnter '鼠标进入，设置背景色
         Dim ctrl As PictureBox = CType(sender, PictureBox)
-        ctrl.BackColor = Color.FromArgb(CType(50, Byte), CType(172, Byte), CType(0, Byte), CType(247, Byte))
+        ctrl.BackColor = Color.FromArgb(50, 172, 0, 247)
         ctrl.Cursor = Cursors.Hand
     End Sub
 
@@ -72,7 +72,7 @@ Partial Public Class Frm_GenStatus
         ' On release the pointer is still over the control, so it returns to the hover shade
         ' rather than to transparent.
         Dim ctrl As PictureBox = CType(sender, PictureBox)
-        ctrl.BackColor = Color.FromArgb(CType(50, Byte), CType(172, Byte), CType(0, Byte), CType(247, Byte))
+        ctrl.BackColor = Color.FromArgb(50, 172, 0, 247)
     End Sub
 
 
@@ -134,11 +134,11 @@ Partial Public Class Frm_GenStatus
     Private Sub GetSensor(ByVal sensorNum As Integer, ByVal nameLabel As Label, ByVal valueLabel As Label)
         Dim StartIndex As Integer = (sensorNum - 1) * 19
 
-        Dim val1 As UInt16 = BigConfig_SensorAlarm_2800.ConfigList(0 + StartIndex).ModValue
+        Dim sensorType As UInt16 = BigConfig_SensorAlarm_2800.ConfigList(0 + StartIndex).ModValue
         ' Type 0 greys out both labels. Types 1, 3, 4 and 7 are shown as temperature, 2, 5, 8 and
         ' 9 as pressure, 6 as flow, and 10 and 11 as level. Any other type matches no case and
         ' leaves both labels as they were.
-        Select Case val1
+        Select Case sensorType
             Case 0
                 nameLabel.Enabled = False
                 valueLabel.Enabled = False
@@ -147,36 +147,36 @@ Partial Public Class Frm_GenStatus
                 nameLabel.Enabled = True
                 valueLabel.Enabled = True
                 ' When entry 1 is 0 the reading is looked up by type at RealTimeData(140 + type),
-                ' so type 3 reads index 143. Otherwise it is looked up by sensor at
-                ' RealTimeData(125 + sensorNum), so sensor 4 reads index 129.
+                ' so type 3 reads index 143. Otherwise it is looked up by sensor from
+                ' Monitor.可编程1数值 (126), so sensor 4 reads index 129.
                 If BigConfig_SensorAlarm_2800.ConfigList(1 + StartIndex).ModValue = 0 Then
-                    valueLabel.Text = SharedFun.GetTempValue(RealTimeData(141 + val1 - 1), 0)
+                    valueLabel.Text = SharedFun.GetTempValue(RealTimeData(141 + sensorType - 1), 0)
                 Else '可编程传感器
-                    valueLabel.Text = SharedFun.GetTempValue(RealTimeData(126 + sensorNum - 1), 0)
+                    valueLabel.Text = SharedFun.GetTempValue(RealTimeData(Monitor.可编程1数值 + sensorNum - 1), 0)
                 End If
             Case 2, 5, 8, 9 'XXXX.X Bar
                 nameLabel.Enabled = True
                 valueLabel.Enabled = True
                 If BigConfig_SensorAlarm_2800.ConfigList(1 + StartIndex).ModValue = 0 Then
-                    valueLabel.Text = SharedFun.GetPressValue(RealTimeData(141 + val1 - 1), 0)
+                    valueLabel.Text = SharedFun.GetPressValue(RealTimeData(141 + sensorType - 1), 0)
                 Else '可编程传感器
-                    valueLabel.Text = SharedFun.GetPressValue(RealTimeData(126 + sensorNum - 1), 0)
+                    valueLabel.Text = SharedFun.GetPressValue(RealTimeData(Monitor.可编程1数值 + sensorNum - 1), 0)
                 End If
             Case 6 'XXXL/S
                 nameLabel.Enabled = True
                 valueLabel.Enabled = True
                 If BigConfig_SensorAlarm_2800.ConfigList(1 + StartIndex).ModValue = 0 Then
-                    valueLabel.Text = SharedFun.GetFlowValue(RealTimeData(141 + val1 - 1))
+                    valueLabel.Text = SharedFun.GetFlowValue(RealTimeData(141 + sensorType - 1))
                 Else '可编程传感器
-                    valueLabel.Text = SharedFun.GetFlowValue(RealTimeData(126 + sensorNum - 1))
+                    valueLabel.Text = SharedFun.GetFlowValue(RealTimeData(Monitor.可编程1数值 + sensorNum - 1))
                 End If
             Case 10, 11 'XXXL
                 nameLabel.Enabled = True
                 valueLabel.Enabled = True
                 If BigConfig_SensorAlarm_2800.ConfigList(1 + StartIndex).ModValue = 0 Then
-                    valueLabel.Text = SharedFun.GetLevelValue(RealTimeData(141 + val1 - 1))
+                    valueLabel.Text = SharedFun.GetLevelValue(RealTimeData(141 + sensorType - 1))
                 Else '可编程传感器
-                    valueLabel.Text = SharedFun.GetLevelValue(RealTimeData(126 + sensorNum - 1))
+                    valueLabel.Text = SharedFun.GetLevelValue(RealTimeData(Monitor.可编程1数值 + sensorNum - 1))
                 End If
         End Select
 

@@ -1,17 +1,17 @@
 Public Class Frm_Valve
    
-    Private Sub Frm_Mains_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.EnabledChanged
+    Private Sub Frm_Valve_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.EnabledChanged
         If Me.Enabled Then
             ' On re-enable, ReadValueFlag sets the direction: reload the controls from the shared
             ' configuration, or push the current edits into it.
             If Define_6100N.ReadValueFlag Then ReadValue() Else WriteValue()
         End If
     End Sub
-    Private Sub Frm_Mains_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub Frm_Valve_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Closing always saves the current edits.
         WriteValue()
     End Sub
-    Private Sub Frm_Mains_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Frm_Valve_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Call Common_6100N.AddComboItem(ComboBox1, ParaSet_6100N.Str_Instrument_C, ParaSet_6100N.Str_Instrument_TW, ParaSet_6100N.Str_Instrument_E)
         Call Common_6100N.AddComboItem(ComboBox2, ParaSet_6100N.Str_Instrument_C, ParaSet_6100N.Str_Instrument_TW, ParaSet_6100N.Str_Instrument_E)
         Call Linguister()
@@ -25,24 +25,24 @@ Public Class Frm_Valve
         Try
             ' The combo boxes must already hold their items from Load, or setting SelectedIndex
             ' throws and the catch skips every later control.
-            ComboBox1.SelectedIndex = Define_6100N.BigConfig_UserOutput_2650.ConfigList(82).IndataValue
-            EditConfig_1.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(83).IndataValue
+            ComboBox1.SelectedIndex = Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.进水阀反馈参数).IndataValue
+            EditConfig_1.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.进水阀目标值).IndataValue
             ' CValue holds the raw integer, which is the shown value times CNTScale: 25 at scale
             ' 100 shows as 0.25 Hz/s, and 10 at scale 10 shows as 1.0 %.
-            EditConfig_2.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(84).IndataValue
-            EditConfig_3.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(85).IndataValue
-            EditConfig_4.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(86).IndataValue
-            EditConfig_5.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(87).IndataValue
+            EditConfig_2.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.进水阀响应).IndataValue
+            EditConfig_3.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.进水阀稳定度).IndataValue
+            EditConfig_4.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.进水阀增益).IndataValue
+            EditConfig_5.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.进水阀不工作区).IndataValue
 
             ' Slots 92-97 keep the same order as 82-87 (source, target, response, stability, gain,
             ' dead band), but the supply controls are not numbered in that order. WriteValue must
             ' keep the same pairing.
-            ComboBox2.SelectedIndex = Define_6100N.BigConfig_UserOutput_2650.ConfigList(92).IndataValue
-            EditConfig_10.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(93).IndataValue
-            EditConfig_9.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(94).IndataValue
-            EditConfig_6.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(95).IndataValue
-            EditConfig_8.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(96).IndataValue
-            EditConfig_7.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(97).IndataValue
+            ComboBox2.SelectedIndex = Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.供水阀反馈参数).IndataValue
+            EditConfig_10.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.供水阀目标值).IndataValue
+            EditConfig_9.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.供水阀响应).IndataValue
+            EditConfig_6.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.供水阀稳定度).IndataValue
+            EditConfig_8.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.供水阀增益).IndataValue
+            EditConfig_7.CValue = Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.供水阀不工作区).IndataValue
         Catch ex As Exception
             MsgBox(Me.Text & " - ReadValue() Error!", MsgBoxStyle.Information, "提示")
         End Try
@@ -51,19 +51,19 @@ Public Class Frm_Valve
         Try
             ' When nothing is selected, SelectedIndex is -1, so CUShort throws, the catch shows
             ' the message and this slot and all later slots keep their old values.
-            Define_6100N.BigConfig_UserOutput_2650.ConfigList(82).IndataValue = CUShort(ComboBox1.SelectedIndex)
-            Define_6100N.BigConfig_UserOutput_2650.ConfigList(83).IndataValue = CUShort(EditConfig_1.CValue)
-            Define_6100N.BigConfig_UserOutput_2650.ConfigList(84).IndataValue = CUShort(EditConfig_2.CValue)
-            Define_6100N.BigConfig_UserOutput_2650.ConfigList(85).IndataValue = CUShort(EditConfig_3.CValue)
-            Define_6100N.BigConfig_UserOutput_2650.ConfigList(86).IndataValue = CUShort(EditConfig_4.CValue)
-            Define_6100N.BigConfig_UserOutput_2650.ConfigList(87).IndataValue = CUShort(EditConfig_5.CValue)
+            Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.进水阀反馈参数).IndataValue = CUShort(ComboBox1.SelectedIndex)
+            Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.进水阀目标值).IndataValue = CUShort(EditConfig_1.CValue)
+            Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.进水阀响应).IndataValue = CUShort(EditConfig_2.CValue)
+            Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.进水阀稳定度).IndataValue = CUShort(EditConfig_3.CValue)
+            Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.进水阀增益).IndataValue = CUShort(EditConfig_4.CValue)
+            Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.进水阀不工作区).IndataValue = CUShort(EditConfig_5.CValue)
 
-            Define_6100N.BigConfig_UserOutput_2650.ConfigList(92).IndataValue = CUShort(ComboBox2.SelectedIndex)
-            Define_6100N.BigConfig_UserOutput_2650.ConfigList(93).IndataValue = CUShort(EditConfig_10.CValue)
-            Define_6100N.BigConfig_UserOutput_2650.ConfigList(94).IndataValue = CUShort(EditConfig_9.CValue)
-            Define_6100N.BigConfig_UserOutput_2650.ConfigList(95).IndataValue = CUShort(EditConfig_6.CValue)
-            Define_6100N.BigConfig_UserOutput_2650.ConfigList(96).IndataValue = CUShort(EditConfig_8.CValue)
-            Define_6100N.BigConfig_UserOutput_2650.ConfigList(97).IndataValue = CUShort(EditConfig_7.CValue)
+            Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.供水阀反馈参数).IndataValue = CUShort(ComboBox2.SelectedIndex)
+            Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.供水阀目标值).IndataValue = CUShort(EditConfig_10.CValue)
+            Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.供水阀响应).IndataValue = CUShort(EditConfig_9.CValue)
+            Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.供水阀稳定度).IndataValue = CUShort(EditConfig_6.CValue)
+            Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.供水阀增益).IndataValue = CUShort(EditConfig_8.CValue)
+            Define_6100N.BigConfig_UserOutput_2650.ConfigList(Config_UserOutput_2650.供水阀不工作区).IndataValue = CUShort(EditConfig_7.CValue)
         Catch ex As Exception
             MsgBox(Me.Text & " - WriteValue() Error!", MsgBoxStyle.Information, "提示")
         End Try
