@@ -22,12 +22,12 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             ' Each input's settings sit 19 entries apart in ConfigList. The mode is at 0, 19, 38,
             ' 57, 76, 95 and 114, and the sub-setting is at the next index. A mode in neither Case
             ' list leaves that slot at 0 from the ReDim.
-            Select Case BigConfig_SensorAlarm_2800.ConfigList(0).ModValue
+            Select Case BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器1类型).ModValue
                 ' For these modes, sub-setting 9 or 10 selects the gain formula and any other
                 ' value selects the offset formula.
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
                     '电压作为输入
-                    If BigConfig_SensorAlarm_2800.ConfigList(1).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(1).ModValue = 10 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器1曲线类型).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器1曲线类型).ModValue = 10 Then
                         ' Gain path: new factor = entered value x10 x current factor / reading.
                         ' Abs(r - 1) + 1 equals r for any reading of 1 or more and is larger below
                         ' that, so the divisor never drops under 1. For example, entered 230.0,
@@ -58,7 +58,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                 ' For these modes the gain formula applies on sub-setting 4 or 5 instead.
                 Case 6, 10, 11
                     '电流作为输入
-                    If BigConfig_SensorAlarm_2800.ConfigList(1).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(1).ModValue = 5 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器1曲线类型).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器1曲线类型).ModValue = 5 Then
                         ' Same gain formula and 600 to 1300 band as the voltage case.
                         JZDataBuf(0) = CType((NumericUpDownArr(0).Value * 10) * RXishu.SensorD(0) / (Math.Abs(RValue.SensorD(0) - 1) + 1), Int64)
                         If JZDataBuf(0) < 600 Or JZDataBuf(0) > 1300 Then
@@ -75,11 +75,11 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                     End If
             End Select
 
-            Select Case BigConfig_SensorAlarm_2800.ConfigList(19).ModValue
+            Select Case BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器2类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
                     '电压作为输入
-                    If BigConfig_SensorAlarm_2800.ConfigList(20).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(20).ModValue = 10 Then
-                        ' Same rules as input 0, using ConfigList(19) and (20) and slot 1.
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器2曲线类型).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器2曲线类型).ModValue = 10 Then
+                        ' Same rules as input 0, using 传感器2类型 and 传感器2曲线类型 and slot 1.
                         JZDataBuf(1) = CType((NumericUpDownArr(1).Value * 10) * RXishu.SensorD(1) / (Math.Abs(RValue.SensorD(1) - 1) + 1), Int64)
                         If JZDataBuf(1) < 600 Or JZDataBuf(1) > 1300 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
@@ -95,7 +95,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
 
                 ' The sub-setting test here is 4 or 5, as for input 0's current modes.
                 Case 6, 10, 11
-                    If BigConfig_SensorAlarm_2800.ConfigList(20).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(20).ModValue = 5 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器2曲线类型).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器2曲线类型).ModValue = 5 Then
                         JZDataBuf(1) = CType((NumericUpDownArr(1).Value * 10) * RXishu.SensorD(1) / (Math.Abs(RValue.SensorD(1) - 1) + 1), Int64)
                         If JZDataBuf(1) < 600 Or JZDataBuf(1) > 1300 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
@@ -110,11 +110,11 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                     End If
             End Select
 
-            Select Case BigConfig_SensorAlarm_2800.ConfigList(38).ModValue
+            Select Case BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器3类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
                     '电压作为输入
-                    If BigConfig_SensorAlarm_2800.ConfigList(39).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(39).ModValue = 10 Then
-                        ' Same rules as input 0, using ConfigList(38) and (39) and slot 2.
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器3曲线类型).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器3曲线类型).ModValue = 10 Then
+                        ' Same rules as input 0, using 传感器3类型 and 传感器3曲线类型 and slot 2.
                         JZDataBuf(2) = CType((NumericUpDownArr(2).Value * 10) * RXishu.SensorD(2) / (Math.Abs(RValue.SensorD(2) - 1) + 1), Int64)
                         If JZDataBuf(2) < 600 Or JZDataBuf(2) > 1300 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
@@ -129,7 +129,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                     End If
                 Case 6, 10, 11
                     '电流作为输入
-                    If BigConfig_SensorAlarm_2800.ConfigList(39).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(39).ModValue = 5 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器3曲线类型).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器3曲线类型).ModValue = 5 Then
                         JZDataBuf(2) = CType((NumericUpDownArr(2).Value * 10) * RXishu.SensorD(2) / (Math.Abs(RValue.SensorD(2) - 1) + 1), Int64)
                         If JZDataBuf(2) < 600 Or JZDataBuf(2) > 1300 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
@@ -144,11 +144,11 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                     End If
             End Select
 
-            Select Case BigConfig_SensorAlarm_2800.ConfigList(57).ModValue
+            Select Case BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器4类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
                     '电压作为输入
-                    If BigConfig_SensorAlarm_2800.ConfigList(58).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(58).ModValue = 10 Then
-                        ' Same rules as input 0, using ConfigList(57) and (58) and slot 3.
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器4曲线类型).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器4曲线类型).ModValue = 10 Then
+                        ' Same rules as input 0, using 传感器4类型 and 传感器4曲线类型 and slot 3.
                         JZDataBuf(3) = CType((NumericUpDownArr(3).Value * 10) * RXishu.SensorD(3) / (Math.Abs(RValue.SensorD(3) - 1) + 1), Int64)
                         If JZDataBuf(3) < 600 Or JZDataBuf(3) > 1300 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
@@ -163,7 +163,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                     End If
                 Case 6, 10, 11
                     '电流作为输入
-                    If BigConfig_SensorAlarm_2800.ConfigList(58).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(58).ModValue = 5 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器4曲线类型).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器4曲线类型).ModValue = 5 Then
                         JZDataBuf(3) = CType((NumericUpDownArr(3).Value * 10) * RXishu.SensorD(3) / (Math.Abs(RValue.SensorD(3) - 1) + 1), Int64)
                         If JZDataBuf(3) < 600 Or JZDataBuf(3) > 1300 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
@@ -178,11 +178,11 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                     End If
             End Select
 
-            Select Case BigConfig_SensorAlarm_2800.ConfigList(76).ModValue
+            Select Case BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器5类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
                     '电压作为输入
-                    If BigConfig_SensorAlarm_2800.ConfigList(77).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(77).ModValue = 10 Then
-                        ' Same rules as input 0, using ConfigList(76) and (77) and slot 4.
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器5曲线类型).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器5曲线类型).ModValue = 10 Then
+                        ' Same rules as input 0, using 传感器5类型 and 传感器5曲线类型 and slot 4.
                         JZDataBuf(4) = CType((NumericUpDownArr(4).Value * 10) * RXishu.SensorD(4) / (Math.Abs(RValue.SensorD(4) - 1) + 1), Int64)
                         If JZDataBuf(4) < 600 Or JZDataBuf(4) > 1300 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
@@ -197,7 +197,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                     End If
                 Case 6, 10, 11
                     '电流作为输入
-                    If BigConfig_SensorAlarm_2800.ConfigList(77).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(77).ModValue = 5 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器5曲线类型).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器5曲线类型).ModValue = 5 Then
                         JZDataBuf(4) = CType((NumericUpDownArr(4).Value * 10) * RXishu.SensorD(4) / (Math.Abs(RValue.SensorD(4) - 1) + 1), Int64)
                         If JZDataBuf(4) < 600 Or JZDataBuf(4) > 1300 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
@@ -212,11 +212,11 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                     End If
             End Select
 
-            Select Case BigConfig_SensorAlarm_2800.ConfigList(95).ModValue
+            Select Case BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器6类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
                     '电压作为输入
-                    If BigConfig_SensorAlarm_2800.ConfigList(96).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(96).ModValue = 10 Then
-                        ' Same rules as input 0, using ConfigList(95) and (96) and slot 5.
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器6曲线类型).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器6曲线类型).ModValue = 10 Then
+                        ' Same rules as input 0, using 传感器6类型 and 传感器6曲线类型 and slot 5.
                         JZDataBuf(5) = CType((NumericUpDownArr(5).Value * 10) * RXishu.SensorD(5) / (Math.Abs(RValue.SensorD(5) - 1) + 1), Int64)
                         If JZDataBuf(5) < 600 Or JZDataBuf(5) > 1300 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
@@ -231,7 +231,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                     End If
                 Case 6, 10, 11
                     '电流作为输入
-                    If BigConfig_SensorAlarm_2800.ConfigList(96).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(96).ModValue = 5 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器6曲线类型).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器6曲线类型).ModValue = 5 Then
                         JZDataBuf(5) = CType((NumericUpDownArr(5).Value * 10) * RXishu.SensorD(5) / (Math.Abs(RValue.SensorD(5) - 1) + 1), Int64)
                         If JZDataBuf(5) < 600 Or JZDataBuf(5) > 1300 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))
@@ -257,11 +257,11 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             JZDataBuf(10) = &HFFFF
             JZDataBuf(11) = &HFFFF
 
-            Select Case BigConfig_SensorAlarm_2800.ConfigList(114).ModValue
+            Select Case BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器7类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
                     '电压作为输入
-                    If BigConfig_SensorAlarm_2800.ConfigList(115).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(115).ModValue = 10 Then
-                        ' Same rules as input 0, using ConfigList(114) and (115), but the result
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器7曲线类型).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器7曲线类型).ModValue = 10 Then
+                        ' Same rules as input 0, using 传感器7类型 and 传感器7曲线类型, but the result
                         ' goes to slot 12 rather than slot 6.
                         JZDataBuf(12) = CType((NumericUpDownArr(6).Value * 10) * RXishu.SensorD(6) / (Math.Abs(RValue.SensorD(6) - 1) + 1), Int64)
                         If JZDataBuf(12) < 600 Or JZDataBuf(12) > 1300 Then
@@ -277,7 +277,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                     End If
                 Case 6, 10, 11
                     '电流作为输入
-                    If BigConfig_SensorAlarm_2800.ConfigList(115).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(115).ModValue = 5 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器7曲线类型).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器7曲线类型).ModValue = 5 Then
                         JZDataBuf(12) = CType((NumericUpDownArr(6).Value * 10) * RXishu.SensorD(6) / (Math.Abs(RValue.SensorD(6) - 1) + 1), Int64)
                         If JZDataBuf(12) < 600 Or JZDataBuf(12) > 1300 Then
                             MsgBox(Common_6100N.Info(ParaSet_6100N.info_Text.误差太大_不能写入), vbInformation, Common_6100N.Info(ParaSet_6100N.info_Text.提示))

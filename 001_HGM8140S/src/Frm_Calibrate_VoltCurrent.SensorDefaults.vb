@@ -35,10 +35,10 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             ' Each sensor channel takes 19 entries in ConfigList: the type sits at the channel's
             ' base index and the curve at base + 1 (0/1, 19/20, 38/39 and so on). The same rule
             ' fills each slot.
-            Select Case Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(0).ModValue
+            Select Case Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器1类型).ModValue
                 ' A type outside 0 to 11 matches no case, so the slot keeps its default 0.
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
-                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(1).ModValue = 9 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(1).ModValue = 10 Then
+                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器1曲线类型).ModValue = 9 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器1曲线类型).ModValue = 10 Then
                         Define_6100N.JZDataBuf(0) = 1000
                     Else
                         Define_6100N.JZDataBuf(0) = 0
@@ -46,21 +46,21 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                 ' Types 6, 10 and 11 get 1000 for curve 4 or 5 instead of 9 or 10. For example,
                 ' type 6 with curve 4 gives 1000, but type 6 with curve 9 gives 0.
                 Case 6, 10, 11
-                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(1).ModValue = 4 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(1).ModValue = 5 Then
+                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器1曲线类型).ModValue = 4 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器1曲线类型).ModValue = 5 Then
                         Define_6100N.JZDataBuf(0) = 1000
                     Else
                         Define_6100N.JZDataBuf(0) = 0
                     End If
             End Select
-            Select Case Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(19).ModValue
+            Select Case Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器2类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
-                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(20).ModValue = 9 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(20).ModValue = 10 Then
+                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器2曲线类型).ModValue = 9 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器2曲线类型).ModValue = 10 Then
                         Define_6100N.JZDataBuf(1) = 1000
                     Else
                         Define_6100N.JZDataBuf(1) = 0
                     End If
                 Case 6, 10, 11
-                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(20).ModValue = 4 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(20).ModValue = 5 Then
+                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器2曲线类型).ModValue = 4 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器2曲线类型).ModValue = 5 Then
                         Define_6100N.JZDataBuf(1) = 1000
                     Else
                         Define_6100N.JZDataBuf(1) = 0
@@ -68,59 +68,59 @@ Partial Public Class Frm_Calibrate_VoltCurrent
 
             End Select
 
-            Select Case Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(38).ModValue
+            Select Case Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器3类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
-                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(39).ModValue = 9 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(39).ModValue = 10 Then
+                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器3曲线类型).ModValue = 9 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器3曲线类型).ModValue = 10 Then
                         Define_6100N.JZDataBuf(2) = 1000
                     Else
                         Define_6100N.JZDataBuf(2) = 0
                     End If
                 Case 6, 10, 11
-                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(39).ModValue = 4 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(39).ModValue = 5 Then
+                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器3曲线类型).ModValue = 4 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器3曲线类型).ModValue = 5 Then
                         Define_6100N.JZDataBuf(2) = 1000
                     Else
                         Define_6100N.JZDataBuf(2) = 0
                     End If
             End Select
 
-            Select Case Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(57).ModValue
+            Select Case Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器4类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
-                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(58).ModValue = 9 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(58).ModValue = 10 Then
+                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器4曲线类型).ModValue = 9 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器4曲线类型).ModValue = 10 Then
                         Define_6100N.JZDataBuf(3) = 1000
                     Else
                         Define_6100N.JZDataBuf(3) = 0
                     End If
                 Case 6, 10, 11
-                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(58).ModValue = 4 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(58).ModValue = 5 Then
+                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器4曲线类型).ModValue = 4 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器4曲线类型).ModValue = 5 Then
                         Define_6100N.JZDataBuf(3) = 1000
                     Else
                         Define_6100N.JZDataBuf(3) = 0
                     End If
             End Select
 
-            Select Case Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(76).ModValue
+            Select Case Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器5类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
-                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(77).ModValue = 9 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(77).ModValue = 10 Then
+                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器5曲线类型).ModValue = 9 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器5曲线类型).ModValue = 10 Then
                         Define_6100N.JZDataBuf(4) = 1000
                     Else
                         Define_6100N.JZDataBuf(4) = 0
                     End If
                 Case 6, 10, 11
-                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(77).ModValue = 4 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(77).ModValue = 5 Then
+                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器5曲线类型).ModValue = 4 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器5曲线类型).ModValue = 5 Then
                         Define_6100N.JZDataBuf(4) = 1000
                     Else
                         Define_6100N.JZDataBuf(4) = 0
                     End If
             End Select
-            Select Case Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(95).ModValue
+            Select Case Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器6类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
-                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(96).ModValue = 9 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(96).ModValue = 10 Then
+                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器6曲线类型).ModValue = 9 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器6曲线类型).ModValue = 10 Then
                         Define_6100N.JZDataBuf(5) = 1000
                     Else
                         Define_6100N.JZDataBuf(5) = 0
                     End If
                 Case 6, 10, 11
-                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(96).ModValue = 4 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(96).ModValue = 5 Then
+                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器6曲线类型).ModValue = 4 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器6曲线类型).ModValue = 5 Then
                         Define_6100N.JZDataBuf(5) = 1000
                     Else
                         Define_6100N.JZDataBuf(5) = 0
@@ -137,15 +137,15 @@ Partial Public Class Frm_Calibrate_VoltCurrent
             Define_6100N.JZDataBuf(11) = 65535
             ' Slot 12 comes from the channel at base index 114, after the filler block. This keeps
             ' the slot order apart from the channel order.
-            Select Case Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(114).ModValue
+            Select Case Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器7类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
-                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(115).ModValue = 9 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(115).ModValue = 10 Then
+                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器7曲线类型).ModValue = 9 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器7曲线类型).ModValue = 10 Then
                         Define_6100N.JZDataBuf(12) = 1000
                     Else
                         Define_6100N.JZDataBuf(12) = 0
                     End If
                 Case 6, 10, 11
-                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(115).ModValue = 4 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(115).ModValue = 5 Then
+                    If Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器7曲线类型).ModValue = 4 Or Define_6100N.BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器7曲线类型).ModValue = 5 Then
                         Define_6100N.JZDataBuf(12) = 1000
                     Else
                         Define_6100N.JZDataBuf(12) = 0

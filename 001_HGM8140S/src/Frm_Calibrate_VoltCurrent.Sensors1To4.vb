@@ -211,10 +211,10 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         ReDim Define_6100N.JZDataBuf(0)
         Try
             ' Entries 0 and 1 are this sensor's block in ConfigList.
-            Select Case BigConfig_SensorAlarm_2800.ConfigList(0).ModValue
+            Select Case BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器1类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
-                    If BigConfig_SensorAlarm_2800.ConfigList(1).ModValue = 9 Or _
-                        BigConfig_SensorAlarm_2800.ConfigList(1).ModValue = 10 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器1曲线类型).ModValue = 9 Or _
+                        BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器1曲线类型).ModValue = 10 Then
                         ' Ratio form, as for the DC voltages. The accepted range is 600 to 1300,
                         ' with a lower limit below the DC voltages' 700.
                         Define_6100N.JZDataBuf(0) = Convert.ToInt64((NumericUpDownArr(0).Value * 10 * RXishu.SensorD(0)) / (Math.Abs(RValue.SensorD(0) - 1) + 1))
@@ -230,8 +230,8 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                     End If
 
                 Case 6, 10, 11
-                    If BigConfig_SensorAlarm_2800.ConfigList(1).ModValue = 4 Or _
-                       BigConfig_SensorAlarm_2800.ConfigList(1).ModValue = 5 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器1曲线类型).ModValue = 4 Or _
+                       BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器1曲线类型).ModValue = 5 Then
                         Define_6100N.JZDataBuf(0) = Convert.ToInt64((NumericUpDownArr(0).Value * 10 * RXishu.SensorD(0)) / (Math.Abs(RValue.SensorD(0) - 1) + 1))
                         If Define_6100N.JZDataBuf(0) < 600 Or Define_6100N.JZDataBuf(0) > 1300 Then MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示)) : Exit Sub
                     Else
@@ -260,10 +260,10 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         ReDim Define_6100N.JZDataBuf(0)
         Try
             ' Entries 19 and 20 are sensor 2's block, read with channel 1.
-            Select Case BigConfig_SensorAlarm_2800.ConfigList(19).ModValue
+            Select Case BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器2类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
-                    If BigConfig_SensorAlarm_2800.ConfigList(20).ModValue = 9 Or
-                        BigConfig_SensorAlarm_2800.ConfigList(20).ModValue = 10 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器2曲线类型).ModValue = 9 Or
+                        BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器2曲线类型).ModValue = 10 Then
                         Define_6100N.JZDataBuf(0) = Convert.ToInt64((NumericUpDownArr(1).Value * 10 * RXishu.SensorD(1)) / (Math.Abs(RValue.SensorD(1) - 1) + 1))
                         If Define_6100N.JZDataBuf(0) < 600 Or Define_6100N.JZDataBuf(0) > 1300 Then MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示)) : Exit Sub
                     Else
@@ -271,8 +271,8 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                         If SharedFun.Cint16(Define_6100N.JZDataBuf(0)) > 200 Or SharedFun.Cint16(Define_6100N.JZDataBuf(0)) < -200 Then MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示)) : Exit Sub
                     End If
                 Case 6, 10, 11
-                    If BigConfig_SensorAlarm_2800.ConfigList(20).ModValue = 4 Or
-                       BigConfig_SensorAlarm_2800.ConfigList(20).ModValue = 5 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器2曲线类型).ModValue = 4 Or
+                       BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器2曲线类型).ModValue = 5 Then
                         Define_6100N.JZDataBuf(0) = Convert.ToInt64((NumericUpDownArr(1).Value * 10 * RXishu.SensorD(1)) / (Math.Abs(RValue.SensorD(1) - 1) + 1))
                         If Define_6100N.JZDataBuf(0) < 600 Or Define_6100N.JZDataBuf(0) > 1300 Then MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示)) : Exit Sub
                     Else
@@ -296,10 +296,10 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         ReDim Define_6100N.JZDataBuf(0)
         Try
             ' Entries 38 and 39 are sensor 3's block, read with channel 2.
-            Select Case BigConfig_SensorAlarm_2800.ConfigList(38).ModValue
+            Select Case BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器3类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
-                    If BigConfig_SensorAlarm_2800.ConfigList(39).ModValue = 9 Or
-                        BigConfig_SensorAlarm_2800.ConfigList(39).ModValue = 10 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器3曲线类型).ModValue = 9 Or
+                        BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器3曲线类型).ModValue = 10 Then
                         Define_6100N.JZDataBuf(0) = Convert.ToInt64((NumericUpDownArr(2).Value * 10 * RXishu.SensorD(2)) / (Math.Abs(RValue.SensorD(2) - 1) + 1))
                         If Define_6100N.JZDataBuf(0) < 600 Or Define_6100N.JZDataBuf(0) > 1300 Then MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示)) : Exit Sub
                     Else
@@ -307,8 +307,8 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                         If SharedFun.Cint16(Define_6100N.JZDataBuf(0)) > 200 Or SharedFun.Cint16(Define_6100N.JZDataBuf(0)) < -200 Then MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示)) : Exit Sub
                     End If
                 Case 6, 10, 11
-                    If BigConfig_SensorAlarm_2800.ConfigList(39).ModValue = 4 Or
-                       BigConfig_SensorAlarm_2800.ConfigList(39).ModValue = 5 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器3曲线类型).ModValue = 4 Or
+                       BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器3曲线类型).ModValue = 5 Then
                         Define_6100N.JZDataBuf(0) = Convert.ToInt64((NumericUpDownArr(2).Value * 10 * RXishu.SensorD(2)) / (Math.Abs(RValue.SensorD(2) - 1) + 1))
                         If Define_6100N.JZDataBuf(0) < 600 Or Define_6100N.JZDataBuf(0) > 1300 Then MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示)) : Exit Sub
                     Else
@@ -332,10 +332,10 @@ Partial Public Class Frm_Calibrate_VoltCurrent
         ReDim Define_6100N.JZDataBuf(0)
         Try
             ' Entries 57 and 58 are sensor 4's block, read with channel 3.
-            Select Case BigConfig_SensorAlarm_2800.ConfigList(57).ModValue
+            Select Case BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器4类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
-                    If BigConfig_SensorAlarm_2800.ConfigList(58).ModValue = 9 Or
-                        BigConfig_SensorAlarm_2800.ConfigList(58).ModValue = 10 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器4曲线类型).ModValue = 9 Or
+                        BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器4曲线类型).ModValue = 10 Then
                         Define_6100N.JZDataBuf(0) = Convert.ToInt64((NumericUpDownArr(3).Value * 10 * RXishu.SensorD(3)) / (Math.Abs(RValue.SensorD(3) - 1) + 1))
                         If Define_6100N.JZDataBuf(0) < 600 Or Define_6100N.JZDataBuf(0) > 1300 Then MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示)) : Exit Sub
                     Else
@@ -343,8 +343,8 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                         If SharedFun.Cint16(Define_6100N.JZDataBuf(0)) > 200 Or SharedFun.Cint16(Define_6100N.JZDataBuf(0)) < -200 Then MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示)) : Exit Sub
                     End If
                 Case 6, 10, 11
-                    If BigConfig_SensorAlarm_2800.ConfigList(58).ModValue = 4 Or
-                       BigConfig_SensorAlarm_2800.ConfigList(58).ModValue = 5 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器4曲线类型).ModValue = 4 Or
+                       BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器4曲线类型).ModValue = 5 Then
                         Define_6100N.JZDataBuf(0) = Convert.ToInt64((NumericUpDownArr(3).Value * 10 * RXishu.SensorD(3)) / (Math.Abs(RValue.SensorD(3) - 1) + 1))
                         If Define_6100N.JZDataBuf(0) < 600 Or Define_6100N.JZDataBuf(0) > 1300 Then MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示)) : Exit Sub
                     Else

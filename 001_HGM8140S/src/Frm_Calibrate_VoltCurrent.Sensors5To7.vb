@@ -17,9 +17,9 @@ Partial Public Class Frm_Calibrate_VoltCurrent
 
         ReDim JZDataBuf(0)
         Try
-            Select Case BigConfig_SensorAlarm_2800.ConfigList(76).ModValue
+            Select Case BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器5类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
-                    If BigConfig_SensorAlarm_2800.ConfigList(77).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(77).ModValue = 10 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器5曲线类型).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器5曲线类型).ModValue = 10 Then
                         ' Coefficient path: entered value × 10 × current coefficient ÷ reading.
                         ' Entering 50.0 with coefficient 1000 and reading 500 gives 500 × 1000 /
                         ' 500 = 1000. The divisor is never below 1, so a zero reading cannot
@@ -45,7 +45,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                 Case 6, 10, 11
                     ' For these sensor types the coefficient path is chosen by setting 4 or 5
                     ' rather than 9 or 10.
-                    If BigConfig_SensorAlarm_2800.ConfigList(77).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(77).ModValue = 5 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器5曲线类型).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器5曲线类型).ModValue = 5 Then
                         JZDataBuf(0) = NumericUpDownArr(4).Value * 10 * RXishu.SensorD(4) / (Math.Abs(RValue.SensorD(4) - 1) + 1)
                         If JZDataBuf(0) < 600 Or JZDataBuf(0) > 1300 Then
                             MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示))
@@ -78,9 +78,9 @@ Partial Public Class Frm_Calibrate_VoltCurrent
 
         ReDim JZDataBuf(0)
         Try
-            Select Case BigConfig_SensorAlarm_2800.ConfigList(95).ModValue
+            Select Case BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器6类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
-                    If BigConfig_SensorAlarm_2800.ConfigList(96).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(96).ModValue = 10 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器6曲线类型).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器6曲线类型).ModValue = 10 Then
                         JZDataBuf(0) = NumericUpDownArr(5).Value * 10 * RXishu.SensorD(5) / (Math.Abs(RValue.SensorD(5) - 1) + 1)
                         If JZDataBuf(0) < 600 Or JZDataBuf(0) > 1300 Then
                             MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示))
@@ -94,7 +94,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                         End If
                     End If
                 Case 6, 10, 11
-                    If BigConfig_SensorAlarm_2800.ConfigList(96).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(96).ModValue = 5 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器6曲线类型).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器6曲线类型).ModValue = 5 Then
                         JZDataBuf(0) = NumericUpDownArr(5).Value * 10 * RXishu.SensorD(5) / (Math.Abs(RValue.SensorD(5) - 1) + 1)
                         If JZDataBuf(0) < 600 Or JZDataBuf(0) > 1300 Then
                             MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示))
@@ -124,9 +124,9 @@ Partial Public Class Frm_Calibrate_VoltCurrent
 
         ReDim JZDataBuf(0)
         Try
-            Select Case BigConfig_SensorAlarm_2800.ConfigList(114).ModValue
+            Select Case BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器7类型).ModValue
                 Case 0, 1, 2, 3, 4, 5, 7, 8, 9
-                    If BigConfig_SensorAlarm_2800.ConfigList(115).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(115).ModValue = 10 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器7曲线类型).ModValue = 9 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器7曲线类型).ModValue = 10 Then
                         JZDataBuf(0) = NumericUpDownArr(6).Value * 10 * RXishu.SensorD(6) / (Math.Abs(RValue.SensorD(6) - 1) + 1)
                         If JZDataBuf(0) < 600 Or JZDataBuf(0) > 1300 Then
                             MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示))
@@ -140,7 +140,7 @@ Partial Public Class Frm_Calibrate_VoltCurrent
                         End If
                     End If
                 Case 6, 10, 11
-                    If BigConfig_SensorAlarm_2800.ConfigList(115).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(115).ModValue = 5 Then
+                    If BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器7曲线类型).ModValue = 4 Or BigConfig_SensorAlarm_2800.ConfigList(Config_SensorAlarm_2800.传感器7曲线类型).ModValue = 5 Then
                         JZDataBuf(0) = NumericUpDownArr(6).Value * 10 * RXishu.SensorD(6) / (Math.Abs(RValue.SensorD(6) - 1) + 1)
                         If JZDataBuf(0) < 600 Or JZDataBuf(0) > 1300 Then
                             MsgBox(Info(info_Text.误差太大_不能写入), MsgBoxStyle.Information, Info(info_Text.提示))
