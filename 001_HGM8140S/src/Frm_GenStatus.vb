@@ -146,11 +146,11 @@ Partial Public Class Frm_GenStatus
             Case 1, 3, 4, 7 'XXXX℃
                 nameLabel.Enabled = True
                 valueLabel.Enabled = True
-                ' When entry 1 is 0 the reading is looked up by type at RealTimeData(140 + type),
+                ' When entry 1 is 0 the reading is looked up by type from Monitor.传感器位置1数值_CAN (141),
                 ' so type 3 reads index 143. Otherwise it is looked up by sensor from
                 ' Monitor.可编程1数值 (126), so sensor 4 reads index 129.
                 If BigConfig_SensorAlarm_2800.ConfigList(1 + StartIndex).ModValue = 0 Then
-                    valueLabel.Text = SharedFun.GetTempValue(RealTimeData(141 + sensorType - 1), 0)
+                    valueLabel.Text = SharedFun.GetTempValue(RealTimeData(Monitor.传感器位置1数值_CAN + sensorType - 1), 0)
                 Else '可编程传感器
                     valueLabel.Text = SharedFun.GetTempValue(RealTimeData(Monitor.可编程1数值 + sensorNum - 1), 0)
                 End If
@@ -158,7 +158,7 @@ Partial Public Class Frm_GenStatus
                 nameLabel.Enabled = True
                 valueLabel.Enabled = True
                 If BigConfig_SensorAlarm_2800.ConfigList(1 + StartIndex).ModValue = 0 Then
-                    valueLabel.Text = SharedFun.GetPressValue(RealTimeData(141 + sensorType - 1), 0)
+                    valueLabel.Text = SharedFun.GetPressValue(RealTimeData(Monitor.传感器位置1数值_CAN + sensorType - 1), 0)
                 Else '可编程传感器
                     valueLabel.Text = SharedFun.GetPressValue(RealTimeData(Monitor.可编程1数值 + sensorNum - 1), 0)
                 End If
@@ -166,7 +166,7 @@ Partial Public Class Frm_GenStatus
                 nameLabel.Enabled = True
                 valueLabel.Enabled = True
                 If BigConfig_SensorAlarm_2800.ConfigList(1 + StartIndex).ModValue = 0 Then
-                    valueLabel.Text = SharedFun.GetFlowValue(RealTimeData(141 + sensorType - 1))
+                    valueLabel.Text = SharedFun.GetFlowValue(RealTimeData(Monitor.传感器位置1数值_CAN + sensorType - 1))
                 Else '可编程传感器
                     valueLabel.Text = SharedFun.GetFlowValue(RealTimeData(Monitor.可编程1数值 + sensorNum - 1))
                 End If
@@ -174,7 +174,7 @@ Partial Public Class Frm_GenStatus
                 nameLabel.Enabled = True
                 valueLabel.Enabled = True
                 If BigConfig_SensorAlarm_2800.ConfigList(1 + StartIndex).ModValue = 0 Then
-                    valueLabel.Text = SharedFun.GetLevelValue(RealTimeData(141 + sensorType - 1))
+                    valueLabel.Text = SharedFun.GetLevelValue(RealTimeData(Monitor.传感器位置1数值_CAN + sensorType - 1))
                 Else '可编程传感器
                     valueLabel.Text = SharedFun.GetLevelValue(RealTimeData(Monitor.可编程1数值 + sensorNum - 1))
                 End If
