@@ -460,7 +460,7 @@ namespace HGM9X00
                             SmartGen.Common.TopLable = Label1;
                             SmartGen.Common.ProgressBar = ToolStripProgressBar1;
                             Define.CurrentContr = new HGM8140S.HGM6100N(Define.InitValue[0], true);
-                                                        System.Windows.Forms.TreeView tree = TreeView1;
+                            System.Windows.Forms.TreeView tree = TreeView1;
                             // LoadTree takes the tree by ref, so a local copy is passed and the
                             // result is assigned back to the field.
                             Define.CurrentContr.LoadTree(ref tree);
@@ -581,9 +581,9 @@ namespace HGM9X00
             // rebuilding the tree and controls can reset the address box. ToByte throws if the box
             // holds non-numeric text.
             Define.SavedModAddr = Microsoft.VisualBasic.CompilerServices.Conversions.ToByte(ToolStripTextBox3.Text);
-                        Common.changeLanguage("zh-CN", this);
+            Common.changeLanguage("zh-CN", this);
             Text = "CHP150  V" + System.Windows.Forms.Application.ProductVersion;
-                        System.Windows.Forms.TreeView tree = TreeView1;
+            System.Windows.Forms.TreeView tree = TreeView1;
             Define.CurrentContr.LoadTree(ref tree);
             TreeView1 = tree;
             ToolStripTextBox3.Text = Microsoft.VisualBasic.CompilerServices.Conversions.ToString(Define.SavedModAddr);
@@ -606,9 +606,9 @@ namespace HGM9X00
                 Define.InitValue[1] = "1";
                 SmartGen.Common.Language = SmartGen.Common._Language.English;
                 Define.SavedModAddr = Microsoft.VisualBasic.CompilerServices.Conversions.ToByte(ToolStripTextBox3.Text);
-                                Common.changeLanguage("en-US", this);
+                Common.changeLanguage("en-US", this);
                 Text = "CHP150  V" + System.Windows.Forms.Application.ProductVersion;
-                                System.Windows.Forms.TreeView tree = TreeView1;
+                System.Windows.Forms.TreeView tree = TreeView1;
                 Define.CurrentContr.LoadTree(ref tree);
                 TreeView1 = tree;
                 ToolStripTextBox3.Text = Microsoft.VisualBasic.CompilerServices.Conversions.ToString(Define.SavedModAddr);
