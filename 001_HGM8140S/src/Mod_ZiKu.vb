@@ -105,9 +105,9 @@ Module Mod_ZiKu
     Public Sub Strings_To_Config_A(ByVal tempStr As String, ByVal Index As UShort)
         Dim N As Integer = 0
         Dim Temp_Str As String = ""
-        Dim B As String
+        Dim HexCodes As String
         Dim Position As Integer = 0
-        B = ""
+        HexCodes = ""
 
         ' This runs first so that a new non-ASCII character is already in OtherWord when its
         ' position is looked up below.
@@ -120,31 +120,31 @@ Module Mod_ZiKu
             For N = 1 To Len(tempStr)   '转换成汉字编码字符串
                 Temp_Str = Mid(tempStr, N, 1)
                 If AscW(Temp_Str) >= 128 Or Asc(Temp_Str) < 0 Then
-                    If Len(B) > 36 Then Exit For
+                    If Len(HexCodes) > 36 Then Exit For
                     Position = InStr(StrWordAll, Temp_Str)
                     If Position = 0 Then
                         ' Two spaces are used when the character is not found in StrWord &
                         ' OtherWord.
-                        B &= "2020"
+                        HexCodes &= "2020"
                     Else
                         ' A non-ASCII character is stored as &H8000 plus its zero-based position
                         ' in StrWord & OtherWord. For example, the third character becomes "8002".
-                        B &= Right("00" & Hex(&H8000L + Position - 1), 4)
+                        HexCodes &= Right("00" & Hex(&H8000L + Position - 1), 4)
                     End If
                 Else
-                    If Len(B) > 38 Then Exit For
-                    B &= Right("00" & Hex(Asc(Temp_Str)), 2)
+                    If Len(HexCodes) > 38 Then Exit For
+                    HexCodes &= Right("00" & Hex(Asc(Temp_Str)), 2)
                 End If
             Next
 
 
             ' Pads with spaces to 40 hex digits, which is 20 bytes or the 10 registers each label
             ' uses.
-            For N = Len(B) To 20 * 2 - 1 Step 2
-                B &= "20"
+            For N = Len(HexCodes) To 20 * 2 - 1 Step 2
+                HexCodes &= "20"
             Next
-            For N = 0 To Len(B) / 4 - 1
-                Temp_Str = Mid(B, N * 4 + 1, 4)
+            For N = 0 To Len(HexCodes) / 4 - 1
+                Temp_Str = Mid(HexCodes, N * 4 + 1, 4)
                 ' The first byte of each pair goes into the low byte of the register. For example,
                 ' "AB" gives "4142", which is stored as &H4241.
                 BigConfig_Strings_4000.ConfigList(Index + N).IndataValue = CLng("&H" & Right(Temp_Str, 2)) * 256 + CLng("&H" & Left(Temp_Str, 2))
@@ -201,12 +201,10 @@ Module Mod_ZiKu
     Public Function WriteZiKu() As Boolean
         Dim D_Register As Short
         Dim StrTemp As String
-        Dim ZK_Num_Now As Integer
         Try
-            ZK_Num_Now = Len(StrWord & OtherWord)
             ' The upload is skipped only when the character count matches ZK_Num_HZ. A different
             ' set of the same length is not uploaded.
-            If ZK_Num_HZ = ZK_Num_Now Then
+            If ZK_Num_HZ = Len(StrWord & OtherWord) Then
                 Return True
             End If
             StrTemp = ""
@@ -263,7 +261,6 @@ Module Mod_ZiKu
         Dim ZHi As Integer
         Dim ReadDdress As Long
         Dim i As Byte
-        Dim FileLen As Long
         Dim sb As New System.Text.StringBuilder
 
         ZHi = 0
@@ -276,8 +273,7 @@ Module Mod_ZiKu
 
         If File.Exists(StrTemp) Then
             Dim fp As New FileStream(StrTemp, FileMode.Open, FileAccess.Read)
-            FileLen = fp.Length
-            ReDim FZiKuData(FileLen - 1)
+            ReDim FZiKuData(fp.Length - 1)
             fp.Read(FZiKuData, 0, FZiKuData.Length)
             fp.Close()
             If ReadDdress < 0 Or ReadDdress >= FZiKuData.Length Then
